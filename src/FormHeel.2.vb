@@ -1,0 +1,4 @@
+Partial Public Class FormHeel
+    Inherits System.Windows.Forms.Form
+
+End Class
