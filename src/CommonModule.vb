@@ -1,0 +1,48 @@
+Option Compare Binary
+Imports System.IO
+Imports Microsoft.Win32
+
+''' <summary>
+''' Values every form shares: the settings of Parameter.ini and Language.ini, the rows of the
+''' grid after analysis(), the cutting conditions, the number readers and the NC time.
+''' </summary>
+Public Module CommonModule
+
+    Public English As Boolean                   '英語表示
+    Public LangButton As Boolean                '言語切替ボタン表示
+    Public Curdr As String = Application.StartupPath   'プログラムのフォルダー
+    Public UseEditor As String = "notepad.exe"  'エディタ
+    Public FastX As Double = 10000              '早送り速度 X (mm/min)
+    Public FastY As Double = 10000              '早送り速度 Y (mm/min)
+    Public FastZ As Double = 5000               '早送り速度 Z (mm/min)
+    Public G00Hosei As Double = 1               'G00 時間補正係数
+    Public G01Hosei As Double = 1               'G01 時間補正係数
+
+    ' analysis() が 1 から Num まで埋める行データ
+    Public Const MaxData As Integer = 1000
+    Public Num As Integer
+    Public DirCA(MaxData) As Char
+    Public XA(MaxData), YA(MaxData), ZA(MaxData) As Double
+    Public W1A(MaxData), W2A(MaxData), W3A(MaxData), WA(MaxData) As Double
+    Public APA(MaxData), AngA(MaxData), L1A(MaxData), L2A(MaxData) As Double
+
+    ' 切削条件
+    Public RapidZ, ZFchange, ZFchange2, APrch As Double
+    Public CutterD, CutR, CutterD2, CutR2 As Double
+    Public Pitch, Pitch2, Nokoshi, Nokoshi2 As Double
+    Public DNo, DNo2, Feed, Feed2, Feed3, Speed, Speed2, Kaisu As Integer
+    Public G92, DataUnit, NCflag, Way2 As Integer
+
+    ' ncplot1 への受け渡し
+    Public CutRR As Double                      '描画する工具半径
+    Public SNo As Integer                       'ｼﾐｭﾚｰｼｮﾝＮｏ
+
+    Public Ssr As StreamReader = StreamReader.Null '読込用
+
+    ' FormSlide, FormSlideU
+    Public Sstat(8) As Integer
+    Public Sx(8), Sy(8), Sz(8), Sl(8), Sa(8) As Double
+    Public AddLen, CheckHeight As Double
+    Public CutTime As Integer
+
+End Module
