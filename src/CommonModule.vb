@@ -45,4 +45,13 @@ Public Module CommonModule
     Public AddLen, CheckHeight As Double
     Public CutTime As Integer
 
+    '---- 数値の読み込み (GetNumeric, GetData, GetData2) ----
+
+
+    '---- ＮＣ加工時間 (Pmd, GetNcTime) ----
+
+
+    '---- レジストリ (GetKey, OpenSKey, GetRegistry, CreateSKey, SetRegistry) ----
+
+
 End Module

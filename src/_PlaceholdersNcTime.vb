@@ -6,3 +6,10 @@ End Class
 Public Class FormSet
     Inherits Form
 End Class
+Public Module PlaceholderNcTime
+    Public Pmd(10) As Double
+    Public NcRapidLen, NcCutLen, NcRapidTime, NcCutTime, NcTotalTime As Double
+    Public NcErrLine As Integer
+    Public Function GetNcTime(ByVal FileName As String) As Integer
+    End Function
+End Module
