@@ -52,6 +52,60 @@ Public Module CommonModule
 
 
     '---- レジストリ (GetKey, OpenSKey, GetRegistry, CreateSKey, SetRegistry) ----
+    ' 番号でルートキーを返す: 1 ClassesRoot, 2 CurrentUser, 3 LocalMachine, 4 Users,
+    ' 5 PerformanceData, 6 CurrentConfig; ほかは Nothing
+    Public Function GetKey(ByVal Hive As Integer) As RegistryKey
+        Select Case Hive
+            Case 1 : Return Registry.ClassesRoot
+            Case 2 : Return Registry.CurrentUser
+            Case 3 : Return Registry.LocalMachine
+            Case 4 : Return Registry.Users
+            Case 5 : Return Registry.PerformanceData
+            Case 6 : Return Registry.CurrentConfig
+        End Select
+        Return Nothing
+    End Function
+
+    ' サブキーを読み取り専用で開く; 無いときや開けないときは Nothing
+    Public Function OpenSKey(ByVal ParentKey As RegistryKey, ByVal SubKey As String) As RegistryKey
+        If ParentKey Is Nothing Then Return Nothing
+        Try
+            Return ParentKey.OpenSubKey(SubKey)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    ' 値を読む; キーや値が無いときや読めないときは Nothing
+    Public Function GetRegistry(ByVal Key As RegistryKey, ByVal ValueName As String) As Object
+        If Key Is Nothing Then Return Nothing
+        Try
+            Return Key.GetValue(ValueName)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    ' サブキーを書き込み可能で作る (または開く); 作れないときは Nothing
+    Public Function CreateSKey(ByVal ParentKey As RegistryKey, ByVal SubKey As String) As RegistryKey
+        If ParentKey Is Nothing Then Return Nothing
+        Try
+            Return ParentKey.CreateSubKey(SubKey)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    ' 文字列値を書く; 書けたら True
+    Public Function SetRegistry(ByVal Key As RegistryKey, ByVal ValueName As String, ByVal Value As Object) As Boolean
+        If Key Is Nothing Then Return False
+        Try
+            Key.SetValue(ValueName, CStr(Value), RegistryValueKind.String)
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
 
 End Module

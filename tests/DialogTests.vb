@@ -1,0 +1,66 @@
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports Slide
+
+''' <summary>The maintenance dialog, the web page and a hint dialog, each opened by its real caller.</summary>
+Public Class DialogTests
+    Implements IDisposable
+
+    Private ReadOnly Ini As String = Path.Combine(Application.StartupPath, "Parameter.ini")
+    Private ReadOnly SavedIni As String = File.ReadAllText(Ini)
+    Private ReadOnly Menu As New FormMain
+
+    Public Sub New()
+        Menu.Show()
+        English = True
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Menu.Close()   ' writes Parameter.ini
+        File.WriteAllText(Ini, SavedIni)
+        English = False
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceShowsWrittenMarkerValidAndOtherMissing()
+        ' The first marker as UserRightCheck.vb's MakeRegS1 writes it; the second stays missing.
+        Registry.CurrentUser.CreateSubKey("Software\Mnte").SetValue("Slid", New Simple3Des("ENCRYPTION_KEY_PLACEHOLDER").EncryptData("SlideYes"))
+        Dim seen As String() = Nothing
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   Dim d = Application.OpenForms.OfType(Of UserFormMente).FirstOrDefault()
+                                   If d IsNot Nothing Then seen = {d.lblS1.Text, d.lblS2.Text} : d.btnClose.PerformClick()
+                               End Sub
+            t.Start()
+            Try
+                Menu.btnMainta.PerformClick()
+            Finally
+                Registry.CurrentUser.DeleteSubKeyTree("Software\Mnte")
+            End Try
+        End Using
+        Assert.Equal({"valid", "missing"}, seen)
+        Assert.False(Application.OpenForms.OfType(Of UserFormMente).Any())
+    End Sub
+
+    <Fact>
+    Public Sub LinkOpensWebPage()
+        Dim onClick = GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic)
+        onClick.Invoke(Menu.LinkLabel1, {New LinkLabelLinkClickedEventArgs(Menu.LinkLabel1.Links(0))})
+        Dim w = Application.OpenForms.OfType(Of FormWeb).Single()
+        Assert.Equal("New Information", w.Text)
+        w.Close()
+        Assert.False(Application.OpenForms.OfType(Of FormWeb).Any())
+    End Sub
+
+    <Fact>
+    Public Sub HintButtonOpensHintAndCloseClosesIt()
+        Dim f As New FormHeel
+        f.Show()
+        f.btnHint.PerformClick()
+        Dim d = Application.OpenForms.OfType(Of DialogHintHeel).Single()
+        Assert.Equal("Hint", d.Text)
+        d.btnClose.PerformClick()
+        Assert.False(Application.OpenForms.OfType(Of DialogHintHeel).Any())
+        f.Close()
+    End Sub
+End Class
