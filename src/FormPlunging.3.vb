@@ -160,7 +160,7 @@ Partial Public Class FormPlunging
             MySw.WriteLine("%")
             MySw.WriteLine("(PLUNGING ROUGHING CHECK -TOOL CENTER)")
             MySw.WriteLine("(TOOL " + Format(CutterD, "0.00") + " PAI  REMAINDER " + Format(Nokoshi, "0.00") + "  INTERVAL " + Format(Pitch, "0.00") + ")")
-            MySw.WriteLine("(RAPID MOVE Z HEIGHT " + Format(RapidZ, "0.00"))
+            MySw.WriteLine("(RAPID MOVE Z HEIGHT " + Format(RapidZ, "0.00") + ")")
             If G92 = 1 Then
                 MySw.WriteLine("G90G92X0Y0Z" + Format(RapidZ, "0.000"))
             Else
