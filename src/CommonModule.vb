@@ -49,6 +49,72 @@ Public Module CommonModule
 
 
     '---- ＮＣ加工時間 (Pmd, GetNcTime) ----
+    Public Pmd(10) As Double                    '開始位置 Pmd(1), Pmd(2), Pmd(3) = X, Y, Z
+    Public NcRapidLen, NcCutLen As Double       '早送り距離、切削距離 (mm)
+    Public NcRapidTime, NcCutTime, NcTotalTime As Double '早送り時間、切削時間、合計 (min、補正係数込み)
+    Public NcErrLine As Integer                 'F 指令前の切削行 (1 から)
+
+    ''' <summary>
+    ''' Times an NC file as the tool forms write it, from the position Pmd(1..3). G00 moves run each
+    ''' axis at FastX, FastY, FastZ (the slowest axis decides) times G00Hosei; G01 moves take their
+    ''' length over the modal F times G01Hosei; G92 sets the position. Returns 1 when the file can't
+    ''' be read, a G01 move comes before any F, or a rapid rate is not above 0; else 0.
+    ''' </summary>
+    Public Function GetNcTime(ByVal FileName As String) As Integer
+        Dim Lines() As String
+        Dim P(3), T(3) As Double
+        Dim Rapid As Boolean = True
+        Dim Fd, RapidMin, CutMin, L As Double
+
+        NcRapidLen = 0 : NcCutLen = 0 : NcRapidTime = 0 : NcCutTime = 0 : NcTotalTime = 0 : NcErrLine = 0
+        If FastX <= 0 Or FastY <= 0 Or FastZ <= 0 Then Return 1
+        Try
+            Lines = File.ReadAllLines(FileName)
+        Catch ex As Exception
+            Return 1
+        End Try
+
+        P(1) = Pmd(1) : P(2) = Pmd(2) : P(3) = Pmd(3)
+        For n As Integer = 0 To Lines.Length - 1
+            ' コメント ( ) と空白を除いて大文字に。% の行は読まない
+            Dim s As String = System.Text.RegularExpressions.Regex.Replace(Lines(n), "\([^)]*\)?|[ \t]", "").ToUpper
+            If s = "" OrElse s.StartsWith("%") Then Continue For
+            Dim Moved As Boolean = False, Set92 As Boolean = False
+            Array.Copy(P, T, 4)
+            ' 語 = 英字 + 数値 (符号、小数点 "." または ",")
+            Dim Words = System.Text.RegularExpressions.Regex.Matches(s, "([A-Z])([+-]?(\d+[.,]?\d*|[.,]\d+))")
+            For Each w As System.Text.RegularExpressions.Match In Words
+                Dim v As Double = Val(w.Groups(2).Value.Replace(",", "."))
+                Select Case w.Groups(1).Value
+                    Case "G"
+                        If v = 0 Then Rapid = True
+                        If v = 1 Then Rapid = False
+                        If v = 92 Then Set92 = True
+                    Case "F" : Fd = v
+                    Case "X" : T(1) = v : Moved = True
+                    Case "Y" : T(2) = v : Moved = True
+                    Case "Z" : T(3) = v : Moved = True
+                End Select
+            Next
+            If Moved And Not Set92 Then
+                L = Math.Sqrt((T(1) - P(1)) ^ 2 + (T(2) - P(2)) ^ 2 + (T(3) - P(3)) ^ 2)
+                If Rapid Then
+                    NcRapidLen += L
+                    RapidMin += Math.Max(Math.Max(Math.Abs(T(1) - P(1)) / FastX, Math.Abs(T(2) - P(2)) / FastY), Math.Abs(T(3) - P(3)) / FastZ)
+                Else
+                    If Fd <= 0 Then NcErrLine = n + 1 : Return 1
+                    NcCutLen += L
+                    CutMin += L / Fd
+                End If
+            End If
+            If Moved Then Array.Copy(T, P, 4)
+        Next
+
+        NcRapidTime = RapidMin * G00Hosei
+        NcCutTime = CutMin * G01Hosei
+        NcTotalTime = NcRapidTime + NcCutTime
+        Return 0
+    End Function
 
 
     '---- レジストリ (GetKey, OpenSKey, GetRegistry, CreateSKey, SetRegistry) ----
