@@ -46,6 +46,88 @@ Public Module CommonModule
     Public CutTime As Integer
 
     '---- 数値の読み込み (GetNumeric, GetData, GetData2) ----
+    '------------------------------------------------------------------------------
+    '機能：StrLine の Pos から数値 (符号, 数字, 小数点１つ) を読む
+    '      小数点のない数値だけに単位 tani (1, 1/1000, 1/100) を掛ける
+    '入出力：(Pos) [Ref] : 読んだ数値の次の位置へ進める ("+" "-" "." 数字の位置で呼ぶので必ず１文字以上進む)
+    '出力：数字を読めたら TRUE
+    '------------------------------------------------------------------------------
+    Public Function GetNumeric(ByVal StrLine As String, ByVal Length As Integer, ByRef Pos As Integer, ByRef Value As Double, ByVal tani As Double) As Boolean
+        Dim Start As Integer = Pos
+        Dim Digits As Integer = 0
+        Dim Point As Boolean = False
+        Dim c As Char
+        If Pos < Length AndAlso (StrLine(Pos) = "+"c OrElse StrLine(Pos) = "-"c) Then Pos += 1
+        Do While Pos < Length
+            c = StrLine(Pos)
+            If c = "."c And Not Point Then
+                Point = True
+            ElseIf c >= "0"c And c <= "9"c Then
+                Digits += 1
+            Else
+                Exit Do
+            End If
+            Pos += 1
+        Loop
+        Value = 0
+        If Digits = 0 Then Return False
+        Value = Double.Parse(StrLine.Substring(Start, Pos - Start), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture)
+        If Not Point Then Value = Math.Round(Value * tani, 9)
+        Return True
+    End Function
+
+    '------------------------------------------------------------------------------
+    '機能：ＮＣデータ１行から X, Y, Z (大文字のみ) の数値を Out(1..Nb) に取り出す
+    '      NCflag が 1 以外の時は GetData2 と同じ
+    '出力：１つでも取り出せたら TRUE (空行・コメント行は FALSE, Out はそのまま)
+    '------------------------------------------------------------------------------
+    Public Function GetData(ByVal tani As Double, ByVal NCflag As Integer, ByVal StrLine As String, ByVal Nb As Integer, ByRef Out() As Double) As Boolean
+        Dim istat As Integer
+        If NCflag <> 1 Then Return GetData2(tani, NCflag, StrLine, Nb, Out, istat)
+        Return ReadValues(tani, StrLine, Nb, Out, True)
+    End Function
+
+    '------------------------------------------------------------------------------
+    '機能：１行の数値を Out(1..Nb) に取り出す
+    '      (istat) [Out] : X も Y もない行は 0 (数値を順に Out(1), Out(2) ...), ある行は 1 (GetData と同じ)
+    '出力：１つでも取り出せたら TRUE
+    '------------------------------------------------------------------------------
+    Public Function GetData2(ByVal tani As Double, ByVal NCflag As Integer, ByVal StrLine As String, ByVal Nb As Integer, ByRef Out() As Double, ByRef istat As Integer) As Boolean
+        istat = 0
+        If Trim(StrLine) = "" OrElse Trim(StrLine).StartsWith("(") Then Return False
+        If InStr(StrLine, "X") > 0 Or InStr(StrLine, "Y") > 0 Then istat = 1
+        Return ReadValues(tani, StrLine, Nb, Out, istat = 1)
+    End Function
+
+    ' ByLetter: X, Y, Z が次の数値の入る場所を決め, 他の英字はそれを取り消す。
+    ' 場所のない数値 (G01, F300 等) は Out(0) に入り, 数えない。"(...)" は読み飛ばす。
+    Private Function ReadValues(ByVal tani As Double, ByVal StrLine As String, ByVal Nb As Integer, ByRef Out() As Double, ByVal ByLetter As Boolean) As Boolean
+        Dim Pos, Slot, Count As Integer
+        Dim c As Char
+        If Trim(StrLine) = "" OrElse Trim(StrLine).StartsWith("(") Then Return False
+        For Slot = 1 To Nb
+            Out(Slot) = 0
+        Next
+        Slot = 0
+        Do While Pos < StrLine.Length And Count < Nb
+            c = StrLine(Pos)
+            If c = "+"c Or c = "-"c Or c = "."c Or (c >= "0"c And c <= "9"c) Then
+                If Not ByLetter Then Slot = Count + 1
+                GetNumeric(StrLine, StrLine.Length, Pos, Out(Slot), tani)
+                If Slot > 0 Then Count += 1
+                Slot = 0
+                Continue Do
+            End If
+            If c = "("c Then
+                Pos = StrLine.IndexOf(")"c, Pos)
+                If Pos < 0 Then Exit Do
+            ElseIf ByLetter And Char.IsLetter(c) Then
+                Slot = InStr("XYZ", c)
+            End If
+            Pos += 1
+        Loop
+        Return Count > 0
+    End Function
 
 
     '---- ＮＣ加工時間 (Pmd, GetNcTime) ----
