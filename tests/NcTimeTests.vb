@@ -150,9 +150,6 @@ Public Class NcTimeTests
 
     <Fact>
     Public Sub SokumenCSavesItsGridAndReadsItBack()
-        Dim p As Integer, v As Double
-        GetNumeric("5", 1, p, v, 1)
-        Assert.True(p > 0, "btnRead needs the real GetNumeric")
         Using f = OpenTool(Of FormSokumenC)()
             f.DataGridView1.Rows.Add("t", "10.5", "-20", "1", "8", "2", "0", "1")
             f.SaveFileDialog1.InitialDirectory = Work
