@@ -1,4 +1,4 @@
-''' <summary>Hint: the pictures of the tool form's data, and a close button.</summary>
+''' <summary>Hint of the slide cut forms: pictures of the data, and a close button. The other hint dialogs inherit it.</summary>
 Public Class DialogHint
 
     Private Sub DialogHint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

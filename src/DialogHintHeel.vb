@@ -1,14 +1,9 @@
-''' <summary>Hint: the pictures of the tool form's data, and a close button.</summary>
+''' <summary>Hint of the heel guide forms: DialogHint with their pictures.</summary>
 Public Class DialogHintHeel
+    Inherits DialogHint
 
-    Private Sub DialogHintHeel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If English Then
-            Me.Text = "Hint"
-            btnClose.Text = "Close"
-        End If
-    End Sub
-
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        Me.Close()
+    Public Sub New()
+        PictureBox1.Image = My.Resources.Resources.HintHeel
+        PictureBox2.Image = My.Resources.Resources.HintHeel2
     End Sub
 End Class
