@@ -2,75 +2,33 @@ Imports Slide
 
 ''' <summary>The five TOOL CENTRE forms: START's four NC files, the blank-field check, the ini files.</summary>
 Public Class CentreFormTests
-    Implements IDisposable
-
-    Private ReadOnly Out As String = Path.Combine(Application.StartupPath, "CentreOut")
-    Private ReadOnly Saved As New Dictionary(Of String, String)
+    Inherits FormTests
 
     Public Sub New()
+        ' The forms start empty.
         For Each name In {"SokumenC", "SokumenDataC", "NanameC", "NanameDataC", "HeelC", "HeelDataC", "LGuideC", "LGuideDataC", "Plunging", "PlungingData"}
-            Dim p = Path.Combine(Application.StartupPath, name & ".ini")
-            Saved(p) = If(File.Exists(p), File.ReadAllText(p), Nothing)
-            File.Delete(p)
+            File.Delete(Path.Combine(Dir, name & ".ini"))
         Next
-        If Directory.Exists(Out) Then Directory.Delete(Out, True)
-        Directory.CreateDirectory(Out)
-        English = True
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each kv In Saved
-            If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllText(kv.Key, kv.Value)
-        Next
-        English = False
-        Directory.Delete(Out, True)
-    End Sub
-
-    ''' <summary>Shows the form, fills the common boxes, then "name=value" boxes (a radio button named
-    ''' alone is checked) and the grid rows (cells split on spaces).</summary>
-    Private Function Open(Of T As {Form, New})(ByVal boxes As String, ParamArray rows() As String) As T
-        Dim f As New T
-        f.Show()
-        boxes = "txtZrapid=50 txtZFchange=2 txtDia=10 txtD=0.2 txtPitch=2 txtFeed=300 txtSpeed=2000 txtDia2=8 txtD2=0.1 " &
-                "txtFeed2=200 txtSpeed2=3000 txtFeed3=1000 txtFile=R.NC txtFileC=RC.NC txtFile2=F.NC txtFileC2=FC.NC txtDir=" & Out & " " & boxes
-        For Each pair In boxes.Trim().Split(" "c)
-            Dim c = f.Controls.Find(pair.Split("="c)(0), True)(0)
-            If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = True Else c.Text = pair.Split("="c)(1)
-        Next
-        For Each r In rows
-            CType(f.Controls.Find("DataGridView1", True)(0), DataGridView).Rows.Add(r.Split(" "c))
-        Next
-        Return f
+    ''' <summary>A tool form with the sample settings, stock 0.2 / 0.1, the boxes given and the rows.</summary>
+    Private Function Open(Of T As {Form, New})(ByVal boxes As String, ByVal ParamArray rows() As String) As T
+        Return Tool(New T, "txtD=0.2 txtD2=0.1 " & boxes, rows)
     End Function
 
-    ''' <summary>Presses START; returns the boxes shown.</summary>
-    Private Shared Function Start(ByVal f As Form) As List(Of String)
-        Using boxes As New MessageBoxWatch
-            CType(f.Controls.Find("btnExe", True)(0), Button).PerformClick()
-            Return boxes.Texts
-        End Using
-    End Function
-
-    ''' <summary>START with two rows: two boxes, four files with the common footer, each holding its given
-    ''' runs of lines (runs separated by a blank line).</summary>
-    Private Sub StartWrites(ByVal f As Form, ByVal rough As String, ByVal roughCheck As String, ByVal finish As String, ByVal finishCheck As String)
-        Assert.Equal({"Data is 2 Lines.", "finished!"}, Start(f))
-        f.Close()
-        Dim want = {rough, roughCheck, finish, finishCheck}
-        Dim names = {"R.NC", "RC.NC", "F.NC", "FC.NC"}
+    ''' <summary>START with two rows writes four files, each holding its given runs of lines (runs separated by a blank line).</summary>
+    Private Sub StartWrites(ByVal f As Form, ByVal ParamArray want() As String)
+        Dim files = Programs(f)
         For i = 0 To 3
-            Dim text = File.ReadAllText(Path.Combine(Out, names(i))).Replace(vbCr, "")
-            Assert.StartsWith("%" & vbLf, text)
-            Assert.EndsWith("G00Z50.000" & vbLf & "G00X0Y0" & vbLf & "M05" & vbLf & "M02" & vbLf & "%" & vbLf, text)
             For Each run In want(i).Replace(vbCr, "").Split({vbLf & vbLf}, StringSplitOptions.None)
-                Assert.Contains(run, text)
+                Assert.Contains(run, files(i))
             Next
         Next
     End Sub
 
     <Fact>
     Public Sub SokumenCStartWritesFourFiles()
-        StartWrites(Open(Of FormSokumenC)("txtZFchange2=2 txtKaisu=2 RdoBtnNo", "L 100 50 0 30 3 5 5", "t 0 0 10 20 2 3 1"),
+        StartWrites(Open(Of FormSokumenC)("RdoBtnNo", "L 100 50 0 30 3 5 5", "t 0 0 10 20 2 3 1"),
 "(SIDE CUT ROUGHING -TOOL CENTER)
 (TOOL 10.00 PAI  REMAINDER 0.20  Z DOWN 2.00)
 (RAPID MOVE Z HEIGHT 50.00  G01 MODE 2.00 UP)
@@ -144,7 +102,7 @@ G00Z50.000")
     ''' <summary>Row 1 is turned 30° about (X, Y) by DispModule's rot3dp/gorot; row 2 is not turned.</summary>
     <Fact>
     Public Sub NanameCStartWritesFourFiles()
-        StartWrites(Open(Of FormNanameC)("txtZFchange2=2 txtKaisu=2 RdoBtnNo", "30 100 50 0 0 40 10 3 5 5", "0 0 0 10 5 25 8 2 3 1"),
+        StartWrites(Open(Of FormNanameC)("RdoBtnNo", "30 100 50 0 0 40 10 3 5 5", "0 0 0 10 5 25 8 2 3 1"),
 "(DIAGONAL CUT ROUGHING -TOOL CENTER)
 (TOOL 10.00 PAI  REMAINDER 0.20  Z DOWN 2.00)
 (RAPID MOVE Z HEIGHT 50.00  G01 MODE 2.00 UP)
@@ -192,7 +150,7 @@ G01X25.000Y3.900")
 
     <Fact>
     Public Sub HeelCStartWritesFourFiles()
-        StartWrites(Open(Of FormHeelC)("txtZFchange2=2 txtKaisu=2 txtApproach=20 RdoBtnNo", "L 100 50 0 40 30 5 5", "B 0 0 10 30 20 3 1"),
+        StartWrites(Open(Of FormHeelC)("RdoBtnNo", "L 100 50 0 40 30 5 5", "B 0 0 10 30 20 3 1"),
 "(HEEL GUIDE ROUGHING -TOOL CENTER)
 (TOOL 10.00 PAI  REMAINDER 0.20  Z DOWN 2.00)
 (RAPID MOVE Z HEIGHT 50.00  APPROACH 20.00  G01 MODE 2.00 UP)
@@ -244,7 +202,7 @@ G01X104.100Y65.900")
 
     <Fact>
     Public Sub LGuideCStartWritesFourFiles()
-        StartWrites(Open(Of FormLGuideC)("txtZFchange2=2 txtKaisu=2 txtApproach=20 RdoBtnNo", "A 100 50 0 30 25 5 5", "C 0 0 10 20 30 3 1"),
+        StartWrites(Open(Of FormLGuideC)("RdoBtnNo", "A 100 50 0 30 25 5 5", "C 0 0 10 20 30 3 1"),
 "(L GUIDE ROUGHING -TOOL CENTER)
 (TOOL 10.00 PAI  REMAINDER 0.20  Z DOWN 2.00)
 (RAPID MOVE Z HEIGHT 50.00  APPROACH 20.00  G01 MODE 2.00 UP)
@@ -355,26 +313,21 @@ M01")
 
     <Fact>
     Public Sub BlankFieldGivesMessageAndWritesNothing()
-        Dim forms As Form() = {Open(Of FormSokumenC)("txtZFchange2=2 txtKaisu=2 txtFeed3=", "L 100 50 0 30 3 5 5"),
-            Open(Of FormNanameC)("txtZFchange2= txtKaisu=2", "30 100 50 0 0 40 10 3 5 5"),
-            Open(Of FormHeelC)("txtZFchange2=2 txtKaisu=2 txtApproach=", "L 100 50 0 40 30 5 5"),
-            Open(Of FormLGuideC)("txtZFchange2=2 txtKaisu= txtApproach=20", "A 100 50 0 30 25 5 5"),
-            Open(Of FormPlunging)("txtPitch2=", "L 100 50 0 10 15 15")}
-        For Each f In forms
-            Assert.Equal({"Fill out the Blank, except light blue blank."}, Start(f))
-            f.Close()
-        Next
-        Assert.Empty(Directory.GetFiles(Out))
+        BlankIsRefused(Open(Of FormSokumenC)("txtFeed3=", "L 100 50 0 30 3 5 5"),
+            Open(Of FormNanameC)("txtZFchange2=", "30 100 50 0 0 40 10 3 5 5"),
+            Open(Of FormHeelC)("txtApproach=", "L 100 50 0 40 30 5 5"),
+            Open(Of FormLGuideC)("txtKaisu=", "A 100 50 0 30 25 5 5"),
+            Open(Of FormPlunging)("txtPitch2=", "L 100 50 0 10 15 15"))
     End Sub
 
     <Fact>
     Public Sub HeelCKeepsSettingsInIniFiles()
-        Using f = Open(Of FormHeelC)("txtZFchange2=3 txtKaisu=2 txtApproach=20 RdoBtnYes rbnUnit1000 rbnNC", "l 100 50 0 40 30 5 5", "B 0 0 10 30 20 3 1")
+        Using f = Open(Of FormHeelC)("txtZFchange2=3 RdoBtnYes rbnUnit1000 rbnNC", "l 100 50 0 40 30 5 5", "B 0 0 10 30 20 3 1")
             f.Close()
         End Using
-        Dim ini = File.ReadAllLines(Path.Combine(Application.StartupPath, "HeelC.ini"))
+        Dim ini = File.ReadAllLines(Path.Combine(Dir, "HeelC.ini"))
         Assert.Equal({"10", "0.2", "2", "300", "2000", "8", "0.1", "2", "200", "3000", "1000", "50", "20", "2", "3", "1", "2", "1", Out, "R.NC", "F.NC", "RC.NC", "FC.NC"}, ini)
-        Assert.Equal({"L 100 50 0 40 30 5 5", "B 0 0 10 30 20 3 1"}, File.ReadAllLines(Path.Combine(Application.StartupPath, "HeelDataC.ini")))
+        Assert.Equal({"L 100 50 0 40 30 5 5", "B 0 0 10 30 20 3 1"}, File.ReadAllLines(Path.Combine(Dir, "HeelDataC.ini")))
         Using f As New FormHeelC
             f.Show()
             Assert.Equal("20", f.txtApproach.Text)

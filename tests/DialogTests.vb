@@ -4,21 +4,18 @@ Imports Slide
 
 ''' <summary>The maintenance dialog, the web page and a hint dialog, each opened by its real caller.</summary>
 Public Class DialogTests
-    Implements IDisposable
+    Inherits FormTests
 
-    Private ReadOnly Ini As String = Path.Combine(Application.StartupPath, "Parameter.ini")
-    Private ReadOnly SavedIni As String = File.ReadAllText(Ini)
     Private ReadOnly Menu As New FormMain
 
     Public Sub New()
-        Menu.Show()
+        Menu.Show()   ' reads Language.ini
         English = True
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         Menu.Close()   ' writes Parameter.ini
-        File.WriteAllText(Ini, SavedIni)
-        English = False
+        MyBase.Dispose()
     End Sub
 
     <Fact>
@@ -26,18 +23,15 @@ Public Class DialogTests
         ' The first marker as UserRightCheck.vb's MakeRegS1 writes it; the second stays missing.
         Registry.CurrentUser.CreateSubKey("Software\Mnte").SetValue("Slid", New Simple3Des("ENCRYPTION_KEY_PLACEHOLDER").EncryptData("SlideYes"))
         Dim seen As String() = Nothing
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   Dim d = Application.OpenForms.OfType(Of UserFormMente).FirstOrDefault()
-                                   If d IsNot Nothing Then seen = {d.lblS1.Text, d.lblS2.Text} : d.btnClose.PerformClick()
-                               End Sub
-            t.Start()
-            Try
-                Menu.btnMainta.PerformClick()
-            Finally
-                Registry.CurrentUser.DeleteSubKeyTree("Software\Mnte")
-            End Try
-        End Using
+        Try
+            WithDialog(Of UserFormMente)(Sub() Menu.btnMainta.PerformClick(),
+                Sub(d)
+                    seen = {d.lblS1.Text, d.lblS2.Text}
+                    d.btnClose.PerformClick()
+                End Sub)
+        Finally
+            Registry.CurrentUser.DeleteSubKeyTree("Software\Mnte")
+        End Try
         Assert.Equal({"valid", "missing"}, seen)
         Assert.False(Application.OpenForms.OfType(Of UserFormMente).Any())
     End Sub

@@ -3,58 +3,12 @@ Imports System.Reflection
 
 ''' <summary>Tool-path drawing: ncplot1's File10 through the tool forms, the drawing window, and the geometry under it.</summary>
 Public Class DrawingTests
-    Implements IDisposable
+    Inherits FormTests
 
-    Private ReadOnly Dir As String = Application.StartupPath
-    Private ReadOnly NcDir As String = Path.Combine(Path.GetTempPath(), "slide-draw")
-    Private ReadOnly Saved As New Dictionary(Of String, String)
-
-    Public Sub New()
-        For Each name In {"Heel.ini", "HeelData.ini", "LGuideC.ini", "LGuideDataC.ini", "File10"}
-            Dim p = Path.Combine(Dir, name)
-            Saved(p) = If(File.Exists(p), File.ReadAllText(p), Nothing)
-        Next
-        If Directory.Exists(NcDir) Then Directory.Delete(NcDir, True)
-        Directory.CreateDirectory(NcDir)
-        English = True
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each kv In Saved
-            If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllText(kv.Key, kv.Value)
-        Next
-        Directory.Delete(NcDir, True)
-        English = False
-    End Sub
-
-    ''' <summary>Sample settings of jobs.md §0 (centre forms: stock 0.2 / 0) and one grid row.</summary>
-    Private Function Tool(Of T As {Form, New})(centre As Boolean, ParamArray row() As Object) As T
-        Dim f As New T
-        f.Show()
-        Dim a() As String = {"txtDir", NcDir, "txtFile", "R.NC", "txtFileC", "RC.NC", "txtFile2", "F.NC", "txtFileC2", "FC.NC",
-                        "txtZrapid", "50", "txtZFchange", "2", "txtZFchange2", "2", "txtDia", "10", "txtD", If(centre, "0.2", "11"),
-                        "txtPitch", "2", "txtFeed", "300", "txtSpeed", "2000", "txtDia2", "8", "txtD2", If(centre, "0", "12"),
-                        "txtKaisu", "2", "txtFeed2", "200", "txtSpeed2", "3000", "txtFeed3", "1000", "txtApproach", "20"}
-        For i = 0 To a.Length - 1 Step 2
-            f.Controls.Find(a(i), True)(0).Text = a(i + 1)
-        Next
-        Dim g = CType(f.Controls.Find("DataGridView1", True)(0), DataGridView)
-        g.Rows.Clear()
-        g.Rows.Add(row)
-        Return f
-    End Function
-
-    ''' <summary>Presses a drawing button; a Timer notes the modal drawing window and closes it.</summary>
+    ''' <summary>Presses a drawing button; returns the type of the modal drawing window, which is closed.</summary>
     Private Shared Function PressDrawing(b As Button) As String
         Dim seen As String = Nothing
-        Using tm As New Timer With {.Interval = 50}
-            AddHandler tm.Tick, Sub()
-                                    Dim g = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name.StartsWith("FormGraph"))
-                                    If g IsNot Nothing Then seen = g.GetType().Name : g.Close()
-                                End Sub
-            tm.Start()
-            b.PerformClick()
-        End Using
+        WithDialog(Of Form)(Sub() b.PerformClick(), Sub(g) seen = g.GetType().Name)
         Return seen
     End Function
 
@@ -66,10 +20,10 @@ Public Class DrawingTests
 
     <Fact>
     Public Sub OffsetFormDrawsRoughingWithCutterLeftOfTravel()
-        Using f = Tool(Of FormHeel)(False, "L", "100", "50", "0", "40", "30", "5", "5"), boxes As New MessageBoxWatch
+        Using f = Tool(New FormHeel, "", "L 100 50 0 40 30 5 5"), boxes As New MessageBoxWatch
             f.btnExe.PerformClick()
             Assert.Equal({"Data is 1 Lines.", "finished!"}, boxes.Texts)
-            Dim nc = File.ReadAllLines(Path.Combine(NcDir, "R.NC"))
+            Dim nc = File.ReadAllLines(Path.Combine(Out, "R.NC"))
             Assert.Contains("G00X130.000Y50.000", nc)
             Assert.Contains("G01G41X130.000Y70.000D11", nc)
             Assert.Equal("FormGraphHeel", PressDrawing(f.BtnDisp))
@@ -84,9 +38,9 @@ Public Class DrawingTests
 
     <Fact>
     Public Sub ToolCentreFormDrawsCutterOnThePath()
-        Using f = Tool(Of FormLGuideC)(True, "A", "100", "50", "0", "30", "25", "5", "5"), boxes As New MessageBoxWatch
+        Using f = Tool(New FormLGuideC, "txtD=0.2 txtD2=0", "A 100 50 0 30 25 5 5"), boxes As New MessageBoxWatch
             f.btnExe.PerformClick()
-            Assert.Contains("G01X105.200Y75.000", File.ReadAllLines(Path.Combine(NcDir, "R.NC")))
+            Assert.Contains("G01X105.200Y75.000", File.ReadAllLines(Path.Combine(Out, "R.NC")))
             Assert.Equal("FormGraphLGuide", PressDrawing(f.BtnDisp))
             Dim r = Records()
             Assert.Equal("1012 / 0 0 50 120 75 50", r(0))
@@ -99,7 +53,7 @@ Public Class DrawingTests
 
     <Fact>
     Public Sub DrawingButtonBeforeStartGivesMessage()
-        Using f = Tool(Of FormHeel)(False, "L", "100", "50", "0", "40", "30", "5", "5"), boxes As New MessageBoxWatch
+        Using f = Tool(New FormHeel, "", "L 100 50 0 40 30 5 5"), boxes As New MessageBoxWatch
             Assert.Null(PressDrawing(f.BtnDisp4))
             Assert.Equal({"There is no Finish Check NC file."}, boxes.Texts)
             f.Close()
@@ -108,7 +62,7 @@ Public Class DrawingTests
 
     ''' <summary>ncplot1 on a small program, then the drawing window opened as the tool forms do, without the dialog.</summary>
     Private Function OpenDrawing() As FormGraphHeel
-        Dim nc = Path.Combine(NcDir, "T.NC")
+        Dim nc = Path.Combine(Out, "T.NC")
         File.WriteAllLines(nc, {"G90G92X0Y0Z50.000", "G00X100.000Y50.000", "G01Z-30.000", "M02"})
         Num = 0 : RapidZ = 50 : CutRR = 0
         Assert.Equal(0, ncplot1(nc))
@@ -151,7 +105,7 @@ Public Class DrawingTests
 
     <Fact>
     Public Sub Ncplot1ReadsTheProgramsDialect()
-        Dim nc = Path.Combine(NcDir, "W.NC")
+        Dim nc = Path.Combine(Out, "W.NC")
         File.WriteAllLines(nc, {"%", "(WORKED EXAMPLE", "G90G92X0Y0Z50.000", "G00X10.000Y0.000", "G00Z5,000", "G01Z0.000", "F300",
                                 "G01G41X20.000Y0.000D1", "G01G40X0Y0", "G00Z50.000", "M02", "G00X99."})
         RapidZ = 0 : CutRR = 3
@@ -164,7 +118,7 @@ Public Class DrawingTests
             File.WriteAllText(nc, bad)
             Assert.Equal(1, ncplot1(nc))
         Next
-        Assert.Equal(1, ncplot1(Path.Combine(NcDir, "none.NC")))
+        Assert.Equal(1, ncplot1(Path.Combine(Out, "none.NC")))
     End Sub
 
     Private Shared Function Turn(code As Integer, deg As Double, x As Double, y As Double, z As Double) As Double()

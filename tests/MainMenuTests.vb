@@ -2,24 +2,7 @@ Imports Slide
 
 ''' <summary>The menu: captions from Language.ini, the licence gate, the language button, Parameter.ini.</summary>
 Public Class MainMenuTests
-    Implements IDisposable
-
-    Private ReadOnly Dir As String = Application.StartupPath
-    Private ReadOnly Saved As New Dictionary(Of String, String)
-
-    Public Sub New()
-        For Each name In {"Language.ini", "Parameter.ini"}
-            Dim p = Path.Combine(Dir, name)
-            Saved(p) = If(File.Exists(p), File.ReadAllText(p), Nothing)
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each kv In Saved
-            If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllText(kv.Key, kv.Value)
-        Next
-        English = False
-    End Sub
+    Inherits FormTests
 
     Private Function OpenMenu(ByVal language As String) As FormMain
         File.WriteAllText(Path.Combine(Dir, "Language.ini"), language & vbCrLf & "ON" & vbCrLf)

@@ -2,67 +2,21 @@ Imports Slide
 
 ''' <summary>NC time (GetNcTime, FormNcTime), FormSet, the edit buttons, FormSokumenC's new handlers.</summary>
 Public Class NcTimeTests
-    Implements IDisposable
-
-    Private ReadOnly Dir As String = Application.StartupPath
-    Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "nctime-tests")
-    Private ReadOnly Saved As New Dictionary(Of String, String)
+    Inherits FormTests
 
     Public Sub New()
-        For Each name In {"Parameter.ini", "Sokumen.ini", "SokumenData.ini", "SokumenC.ini", "SokumenDataC.ini"}
-            Dim p = Path.Combine(Dir, name)
-            Saved(p) = If(File.Exists(p), File.ReadAllText(p), Nothing)
-        Next
-        If Directory.Exists(Work) Then Directory.Delete(Work, True)
-        Directory.CreateDirectory(Work)
-        English = True
         UseEditor = "notepad.exe" : FastX = 10000 : FastY = 10000 : FastZ = 5000 : G00Hosei = 1 : G01Hosei = 1
         Pmd(1) = 0 : Pmd(2) = 0 : Pmd(3) = 50
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each kv In Saved
-            If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllText(kv.Key, kv.Value)
-        Next
-        English = False
-    End Sub
-
-    ''' <summary>A tool form with the sample tool settings and one row L 100 50 0 30 3 5 5 (D/stock 1, files R.NC, F.NC …).</summary>
+    ''' <summary>A tool form with the sample settings, D/stock 1, G92 no, and one row L 100 50 0 30 3 5 5.</summary>
     Private Function OpenTool(Of T As {Form, New})() As T
-        Dim f As New T
-        f.Show()
-        For Each s In {"txtDia=10", "txtD=1", "txtPitch=2", "txtFeed=300", "txtSpeed=2000", "txtDia2=8", "txtD2=1",
-                       "txtKaisu=2", "txtFeed2=200", "txtSpeed2=3000", "txtFeed3=1000", "txtZrapid=50", "txtZFchange=2",
-                       "txtZFchange2=2", "txtDir=" & Work, "txtFile=R.NC", "txtFileC=RC.NC", "txtFile2=F.NC", "txtFileC2=FC.NC"}
-            f.Controls.Find(s.Split("="c)(0), True)(0).Text = s.Split("="c)(1)
-        Next
-        CType(f.Controls.Find("RdoBtnNo", True)(0), RadioButton).Checked = True
-        Dim g = CType(f.Controls.Find("DataGridView1", True)(0), DataGridView)
-        g.Rows.Clear()
-        g.Rows.Add("L", "100", "50", "0", "30", "3", "5", "5")
-        Return f
+        Return Tool(New T, "txtD=1 txtD2=1 RdoBtnNo", "L 100 50 0 30 3 5 5")
     End Function
-
-    ''' <summary>Runs open; a Timer hands the modal T to act, then closes it unless act gave it a result.</summary>
-    ''' It is disposed here, while its owner lives: Mono's finalizer fails on a dialog whose owner is gone.
-    Private Shared Sub WithDialog(Of T As Form)(ByVal open As Action, ByVal act As Action(Of T))
-        Dim tm As New Timer With {.Interval = 50}, d As T = Nothing
-        AddHandler tm.Tick, Sub()
-                                d = Application.OpenForms.OfType(Of T).LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
-                                If d Is Nothing Then Return
-                                tm.Stop()
-                                act(d)
-                                If d.DialogResult = DialogResult.None Then d.Close()
-                            End Sub
-        tm.Start()
-        open()
-        tm.Dispose()
-        If d IsNot Nothing Then d.Dispose()
-    End Sub
 
     ''' <summary>Writes the lines as an NC file and times it.</summary>
     Private Function Nc(ParamArray lines() As String) As Integer
-        Dim p = Path.Combine(Work, "t.nc")
+        Dim p = Path.Combine(Out, "t.nc")
         File.WriteAllLines(p, lines)
         Return GetNcTime(p)
     End Function
@@ -72,9 +26,7 @@ Public Class NcTimeTests
         G00Hosei = 2 : G01Hosei = 1.5
         Dim shown As New List(Of String)
         Using f = OpenTool(Of FormSokumenC)()
-            Using New MessageBoxWatch
-                f.btnExe.PerformClick()
-            End Using
+            Start(f)
             WithDialog(Of FormNcTime)(Sub() f.BtnTimeA.PerformClick(),
                 Sub(d) shown.AddRange({d.LblFile.Text, d.LblRapidLen.Text, d.LblCutLen.Text, d.LblTotalTime.Text}))
             f.Close()
@@ -101,8 +53,8 @@ Public Class NcTimeTests
 
     <Fact>
     Public Sub EditButtonStartsTheEditorWithThePath()
-        Dim log = Path.Combine(Work, "arg.txt")
-        UseEditor = Path.Combine(Work, "editor.sh")
+        Dim log = Path.Combine(Out, "arg.txt")
+        UseEditor = Path.Combine(Out, "editor.sh")
         File.WriteAllText(UseEditor, "#!/bin/sh" & vbLf & "echo ""$1"" > " & log & vbLf)
         Process.Start("chmod", "+x " & UseEditor).WaitForExit()
         Using f = OpenTool(Of FormSokumenC)()
@@ -113,7 +65,7 @@ Public Class NcTimeTests
         While Not File.Exists(log) AndAlso wait.ElapsedMilliseconds < 5000
             Threading.Thread.Sleep(50)
         End While
-        Assert.Equal(Work & "\F.NC", File.ReadAllText(log).Trim())
+        Assert.Equal(Out & "\F.NC", File.ReadAllText(log).Trim())
     End Sub
 
     <Fact>
@@ -152,15 +104,13 @@ Public Class NcTimeTests
     Public Sub SokumenCSavesItsGridAndReadsItBack()
         Using f = OpenTool(Of FormSokumenC)()
             f.DataGridView1.Rows.Add("t", "10.5", "-20", "1", "8", "2", "0", "1")
-            f.SaveFileDialog1.InitialDirectory = Work
-            WithDialog(Of Form)(Sub() f.btnWrite.PerformClick(), Sub(d) d.AcceptButton.PerformClick())
-            Assert.Equal({"L 100 50 0 30 3 5 5", "T 10.5 -20 1 8 2 0 1"}, File.ReadAllLines(Path.Combine(Work, "SokumenData")))
+            WithFile(f.SaveFileDialog1, Sub() f.btnWrite.PerformClick())
+            Assert.Equal({"L 100 50 0 30 3 5 5", "T 10.5 -20 1 8 2 0 1"}, File.ReadAllLines(Path.Combine(Out, "SokumenData")))
             f.btnClear.PerformClick()
             f.rbnNoNC.Checked = True : f.rbnUnit1.Checked = True
-            f.OpenFileDialog1.InitialDirectory = Work
             f.OpenFileDialog1.FileName = "SokumenData"
             Using New MessageBoxWatch
-                WithDialog(Of Form)(Sub() f.btnRead.PerformClick(), Sub(d) d.AcceptButton.PerformClick())
+                WithFile(f.OpenFileDialog1, Sub() f.btnRead.PerformClick())
             End Using
             Dim g = f.DataGridView1
             Assert.Equal("T 10.5 -20 1 8 2 0 1", String.Join(" ", Enumerable.Range(0, 8).Select(Function(c) g(c, 1).Value)))
@@ -193,7 +143,7 @@ Public Class NcTimeTests
     Public Sub ErrorsReturnOne()
         Assert.Equal(1, Nc("G90G92X0Y0Z0", "G01X10", "F100"))
         Assert.Equal(2, NcErrLine)
-        Assert.Equal(1, GetNcTime(Path.Combine(Work, "missing.nc")))
+        Assert.Equal(1, GetNcTime(Path.Combine(Out, "missing.nc")))
         FastZ = 0
         Assert.Equal(1, Nc("G00X10"))
     End Sub

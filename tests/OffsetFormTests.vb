@@ -2,68 +2,22 @@ Imports Slide
 
 ''' <summary>The four OFFSET (G41) tool forms: START writes four programs; settings kept in the ini files.</summary>
 Public Class OffsetFormTests
-    Implements IDisposable
-
-    Private ReadOnly Dir As String = Application.StartupPath
-    Private ReadOnly Out As String = Path.Combine(Path.GetTempPath(), "offset" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly Saved As New Dictionary(Of String, String)
+    Inherits FormTests
 
     Public Sub New()
-        ' The forms start empty: their ini files are set aside and put back afterwards.
+        ' The forms start empty.
         For Each name In {"Sokumen", "Heel", "LGuide", "Naname"}
-            For Each p In {Path.Combine(Dir, name & ".ini"), Path.Combine(Dir, name & "Data.ini")}
-                Saved(p) = If(File.Exists(p), File.ReadAllText(p), Nothing)
-                File.Delete(p)
-            Next
+            File.Delete(Path.Combine(Dir, name & ".ini"))
+            File.Delete(Path.Combine(Dir, name & "Data.ini"))
         Next
-        Directory.CreateDirectory(Out)
-        English = True
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each kv In Saved
-            If kv.Value Is Nothing Then File.Delete(kv.Key) Else File.WriteAllText(kv.Key, kv.Value)
-        Next
-        Directory.Delete(Out, True)
-        English = False
-    End Sub
-
-    Private Shared Function Box(ByVal f As Form, ByVal name As String) As Control
-        Return f.Controls.Find(name, True).FirstOrDefault()
-    End Function
-
-    ''' <summary>Opens the form, fills the boxes of jobs.md §0 and the grid rows.</summary>
-    Private Function Open(ByVal f As Form, ByVal ParamArray rows() As String) As Form
-        f.Show()
-        Dim vals = {"txtZrapid", "50", "txtZFchange2", "2", "txtZFchange", "2", "txtApproach", "20",
-                    "txtDia", "10", "txtD", "11", "txtPitch", "2", "txtFeed", "300", "txtSpeed", "2000",
-                    "txtDia2", "8", "txtD2", "12", "txtKaisu", "2", "txtFeed2", "200", "txtSpeed2", "3000", "txtFeed3", "1000",
-                    "txtDir", Out, "txtFile", "R.NC", "txtFileC", "RC.NC", "txtFile2", "F.NC", "txtFileC2", "FC.NC"}
-        For k = 0 To vals.Length - 1 Step 2
-            Dim b = Box(f, vals(k))
-            If b IsNot Nothing Then b.Text = vals(k + 1)
-        Next
-        For Each r In rows
-            CType(Box(f, "DataGridView1"), DataGridView).Rows.Add(r.Split(" "c))
-        Next
-        Return f
-    End Function
-
-    ''' <summary>Presses START with two rows and returns the roughing, rough check, finishing and finish check files.</summary>
-    Private Function Start(ByVal f As Form, ByVal ParamArray rows() As String) As String()
-        Open(f, rows)
-        Using boxes As New MessageBoxWatch
-            CType(Box(f, "btnExe"), Button).PerformClick()
-            Assert.Equal({"Data is 2 Lines.", "finished!"}, boxes.Texts)
-        End Using
-        f.Close()
-        Dim files = {"R.NC", "RC.NC", "F.NC", "FC.NC"}.Select(Function(n) String.Join(vbLf, File.ReadAllLines(Path.Combine(Out, n))) & vbLf).ToArray()
-        ' Every program: header with S/F of its tool, and the same footer.
+    ''' <summary>START with the sample settings and two rows; returns the four programs, each with the header S/F of its tool.</summary>
+    Private Function StartWrites(Of T As {Form, New})(ByVal ParamArray rows() As String) As String()
+        Dim files = Programs(Tool(New T, "", rows))
         For k = 0 To 3
-            Dim sf = If(k < 2, "S2000" & vbLf & "F300", "S3000" & vbLf & "F200")
-            Has(files(k), "G90G00Z50.000", "G00X0Y0", sf, "M03")
+            Has(files(k), "G90G00Z50.000", "G00X0Y0", If(k < 2, "S2000" & vbLf & "F300", "S3000" & vbLf & "F200"), "M03")
             Assert.StartsWith("%" & vbLf & "(", files(k))
-            Assert.EndsWith(vbLf & "G00Z50.000" & vbLf & "G00X0Y0" & vbLf & "M05" & vbLf & "M02" & vbLf & "%" & vbLf, files(k))
         Next
         Return files
     End Function
@@ -75,7 +29,7 @@ Public Class OffsetFormTests
 
     <Fact>
     Public Sub SokumenStartWritesFourPrograms()
-        Dim p = Start(New FormSokumen, "L 100 50 0 30 3 5 5", "T 0 0 -1 20 2 3 4")
+        Dim p = StartWrites(Of FormSokumen)("L 100 50 0 30 3 5 5", "T 0 0 -1 20 2 3 4")
         Has(p(0), "(SIDE CUT ROUGHING -OFFSET)", "(TOOL 10.00 PAI  D11  Z DOWN 2.00)", "(RAPID MOVE Z HEIGHT 50.00  G01 MODE 2.00 UP)")
         Has(p(0), "(L X100.000 Y50.000 Z0.000 W30.000 AP 3.000 L1 5.000)", "G00X103.000Y62.000", "G00Z2.000", "G01Z0.000", "G01Z-2.000",
             "G01G41X100.000Y65.000D11", "G01X100.000Y35.000", "G01G40X110.000Y35.000", "G01X103.000Y62.000Z-4.000")
@@ -90,7 +44,7 @@ Public Class OffsetFormTests
 
     <Fact>
     Public Sub HeelStartWritesFourPrograms()
-        Dim p = Start(New FormHeel, "L 100 50 0 40 30 5 5", "B 0 0 0 30 20 4 3")
+        Dim p = StartWrites(Of FormHeel)("L 100 50 0 40 30 5 5", "B 0 0 0 30 20 4 3")
         Has(p(0), "(HEEL GUIDE ROUGHING -OFFSET)", "(TOOL 10.00 PAI  D11  Z DOWN 2.00)", "(RAPID MOVE Z HEIGHT 50.00  APPROACH 20.00  G01 MODE 2.00 UP)")
         Has(p(0), "G00X130.000Y50.000", "G00Z2.000", "G01Z0.000", "G01Z-2.000", "G01G41X130.000Y70.000D11", "G01X100.000Y70.000",
             "G01X100.000Y30.000", "G01X130.000Y30.000", "G01G40X130.000Y40.000", "G01X130.000Y50.000Z-4.000")
@@ -106,7 +60,7 @@ Public Class OffsetFormTests
 
     <Fact>
     Public Sub LGuideStartWritesFourPrograms()
-        Dim p = Start(New FormLGuide, "A 100 50 0 30 25 5 5", "C 0 0 0 20 15 3 2")
+        Dim p = StartWrites(Of FormLGuide)("A 100 50 0 30 25 5 5", "C 0 0 0 20 15 3 2")
         Has(p(0), "(L GUIDE ROUGHING -OFFSET)", "(TOOL 10.00 PAI  D11  Z DOWN 2.00)", "(RAPID MOVE Z HEIGHT 50.00  APPROACH 20.00  G01 MODE 2.00 UP)")
         Has(p(0), "G00X120.000Y75.000", "G00Z2.000", "G01Z0.000", "G01Z-2.000", "G01G41X100.000Y75.000D11", "G01X100.000Y50.000",
             "G01X130.000Y50.000", "G01G40X130.000Y60.000", "G01X120.000Y75.000Z-4.000")
@@ -120,7 +74,7 @@ Public Class OffsetFormTests
     <Fact>
     Public Sub NanameStartWritesFourPrograms()
         ' Row 1 turned 30 degrees about (100,50) (rot3dp/gorot); row 2 unturned about (0,0).
-        Dim p = Start(New FormNaname, "30 100 50 0 0 40 10 3 5 5", "0 0 0 -1 10 30 5 2 3 2")
+        Dim p = StartWrites(Of FormNaname)("30 100 50 0 0 40 10 3 5 5", "0 0 0 -1 10 30 5 2 3 2")
         Has(p(0), "(DIAGONAL CUT ROUGHING -OFFSET)", "(TOOL 10.00 PAI  D11  Z DOWN 2.00)", "(RAPID MOVE Z HEIGHT 50.00  G01 MODE 2.00 UP)")
         Has(p(0), "G00X128.543Y74.562", "G00Z2.000", "G01Z0.000", "G01Z-2.000", "G01G41X129.641Y78.660D11", "G01X95.000Y58.660",
             "G01G40X100.000Y50.000", "G01X128.543Y74.562Z-4.000")
@@ -134,24 +88,12 @@ Public Class OffsetFormTests
 
     <Fact>
     Public Sub BlankFieldGivesMessageAndWritesNothing()
-        For Each f As Form In {New FormSokumen, New FormHeel, New FormLGuide, New FormNaname}
-            Open(f)
-            Box(f, "txtFeed3").Text = ""
-            Using boxes As New MessageBoxWatch
-                CType(Box(f, "btnExe"), Button).PerformClick()
-                Assert.Equal({"Fill out the Blank, except light blue blank."}, boxes.Texts)
-            End Using
-            f.Close()
-        Next
-        Assert.Empty(Directory.GetFiles(Out))
+        BlankIsRefused(Tool(New FormSokumen, "txtFeed3="), Tool(New FormHeel, "txtFeed3="), Tool(New FormLGuide, "txtFeed3="), Tool(New FormNaname, "txtFeed3="))
     End Sub
 
     <Fact>
     Public Sub HeelKeepsSettingsInIniFiles()
-        Dim f = Open(New FormHeel, "L 100 50 0 40 30 5 5", "t 0 0 -1 30 20.5 4 3")
-        CType(Box(f, "RdoBtnYes"), RadioButton).Checked = True
-        CType(Box(f, "rbnUnit1000"), RadioButton).Checked = True
-        CType(Box(f, "rbnNC"), RadioButton).Checked = True
+        Dim f = Tool(New FormHeel, "RdoBtnYes rbnUnit1000 rbnNC", "L 100 50 0 40 30 5 5", "t 0 0 -1 30 20.5 4 3")
         Dim names = {"txtDia", "txtD", "txtPitch", "txtFeed", "txtSpeed", "txtDia2", "txtD2", "txtKaisu", "txtFeed2", "txtSpeed2",
                      "txtFeed3", "txtZrapid", "txtApproach", "txtZFchange", "txtZFchange2", "txtDir", "txtFile", "txtFile2", "txtFileC", "txtFileC2"}
         For k = 0 To names.Length - 1

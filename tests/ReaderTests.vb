@@ -3,44 +3,12 @@ Imports Slide
 
 ''' <summary>Read (NC and data files), Save, input-same/clear/insert, and the number readers under them.</summary>
 Public Class ReaderTests
-    Implements IDisposable
+    Inherits FormTests
 
-    Private ReadOnly Dir As String = Application.StartupPath
-    Private ReadOnly Saved As New Dictionary(Of String, String)
-    Private ReadOnly Tmp As String = Path.Combine(Path.GetTempPath(), "reader-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Tmp As String = Path.Combine(Out, "reader")
 
     Public Sub New()
-        ' The forms write their ini files on closing.
-        For Each p In Directory.GetFiles(Dir, "*.ini")
-            Saved(p) = File.ReadAllText(p)
-        Next
         English = False
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each p In Directory.GetFiles(Dir, "*.ini")
-            If Not Saved.ContainsKey(p) Then File.Delete(p)
-        Next
-        For Each kv In Saved
-            File.WriteAllText(kv.Key, kv.Value)
-        Next
-        For Each p In {Tmp & ".nc", Tmp & ".dat"}
-            If File.Exists(p) Then File.Delete(p)
-        Next
-    End Sub
-
-    ' Answers the next Open/Save dialog (Mono shows it as a form) with a file name.
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick,
-            Sub()
-                Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
-                If d Is Nothing Then Return
-                t.Stop()
-                d.Controls.OfType(Of ComboBox).Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First().Text = fileName
-                CType(d.AcceptButton, Button).PerformClick()
-            End Sub
-        t.Start()
     End Sub
 
     Private Shared Function Row(ByVal g As DataGridView, ByVal i As Integer) As Object()
@@ -54,8 +22,7 @@ Public Class ReaderTests
             f.Show()
             f.rbnUnit1000.Checked = True
             f.rbnNC.Checked = True
-            AnswerFileDialog(Tmp & ".nc")
-            f.btnRead.PerformClick()
+            WithFile(f.OpenFileDialog1, Sub() f.btnRead.PerformClick(), Tmp & ".nc")
             Assert.Equal({"2 件読み込みました。"}, boxes.Texts)
             Assert.Equal(New Object() {Nothing, 100.0, -20.5, 50.0, Nothing, Nothing, Nothing, Nothing}, Row(f.DataGridView1, 0))
             Assert.Equal(New Object() {Nothing, 1.0, 2.0, 0.0}, Row(f.DataGridView1, 1).Take(4))
@@ -68,14 +35,12 @@ Public Class ReaderTests
         Using f As New FormNaname, boxes As New MessageBoxWatch
             f.Show()
             f.DataGridView1.Rows.Add(30, 100, 50.5, 0, 0, 40, 10, 3, 5, 5)
-            AnswerFileDialog(Tmp & ".dat")
-            f.btnWrite.PerformClick()
+            WithFile(f.SaveFileDialog1, Sub() f.btnWrite.PerformClick(), Tmp & ".dat")
             Assert.Equal({"30 100 50.5 0 0 40 10 3 5 5"}, File.ReadAllLines(Tmp & ".dat"))
             f.btnClear.PerformClick()
             f.rbnUnit1.Checked = True
             f.rbnNoNC.Checked = True
-            AnswerFileDialog(Tmp & ".dat")
-            f.btnRead.PerformClick()
+            WithFile(f.OpenFileDialog1, Sub() f.btnRead.PerformClick(), Tmp & ".dat")
             Assert.Equal({"1 件読み込みました。"}, boxes.Texts)
             Assert.Equal(New Object() {30.0, 100.0, 50.5, 0.0, 0.0, 40.0, 10.0, 3.0, 5.0, 5.0}, Row(f.DataGridView1, 0))
             f.Close()
