@@ -324,9 +324,9 @@ Public Class Arc
         tt2 = l4 / l5
         If i = 1 Then
             If (Math.Abs(tt1) <= Const1 Or tt1 < 0) And (Math.Abs(tt2) <= Const1 Or tt2 < 0) Then
-                end1 = 3  '範囲外で交点有
-            Else
                 end1 = 1  '範囲内のとき
+            Else
+                end1 = 3  '範囲外で交点有
             End If
         Else
             If (Math.Abs(tt1) <= Const1 Or tt1 < 0) And (Math.Abs(tt2) <= Const1 Or tt2 < 0) Then

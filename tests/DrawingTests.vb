@@ -184,8 +184,8 @@ Public Class DrawingTests
         Assert.Equal(2, up.intAA(low, p1, p2))
         Assert.Equal(5, New Arc(0, 0, 10, 3, 10, 0, 10, 0).intAA(New Arc(10, 0, 10, 3, 20, 0, 20, 0), p1, p2))
         Assert.Equal(0, up.intAA(New Arc(30, 0, 5, 3, 35, 0, 25, 0), p1, p2))
-        ' tangent at both start points: intAA's body gives 3 when the point is on both arcs
-        Assert.Equal(3, up.intAA(New Arc(20, 0, 10, 2, 10, 0, 30, 0), p1, p2))
+        ' tangent at both start points: a point on both arcs counts as in range (1)
+        Assert.Equal(1, up.intAA(New Arc(20, 0, 10, 2, 10, 0, 30, 0), p1, p2))
         Assert.Equal({10.0, 0}, {Math.Round(p1.X, 9), Math.Round(p2.Y, 9)})
         Dim d As Double
         up.MinDist(New Pnt(0, 20), d)
