@@ -204,10 +204,10 @@ Public Class Area
         End If
         pi = Math.PI / 2.0
         tha = -Math.PI
-        ' tha walks from -π to 2π in steps of π/2, which pi holds. Example: center (0,0), radius
+        ' tha walks from -π to 5π/2 in steps of π/2, which pi holds. Example: center (0,0), radius
         ' 5, Hoko 3 from (0,5) to (0,-5) adds (-5,0), pushing Xmin to -5 though both ends have x
         ' 0.
-        For i = 1 To 7
+        For i = 1 To 8
             If tha > oed Then
                 Exit For
             ElseIf tha > ost Then
