@@ -52,6 +52,7 @@ Public Class FormGraphHeel
     Private Sub ToolDisplay_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolDisplay.Click
         grp = PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     '描画
@@ -212,6 +213,7 @@ Public Class FormGraphHeel
             cir = New Circle(XA(i), YA(i), 8)
             FilCircl(kBlush, cir, ZA(i))
         Next
+        kBlush.Dispose()
     End Sub
 
     'データ（20）の描画
@@ -222,6 +224,7 @@ Public Class FormGraphHeel
         Dim v(10), fp(3) As Double
         '
         Ssr = New StreamReader(Curdr + "\File10")
+        Try
         myPen.color = Color.Cyan : myPen.width = 1                   'スイープ点
         myPenD.color = Color.Yellow : myPenD.width = 1               'スイープ配列
         '
@@ -263,7 +266,9 @@ Public Class FormGraphHeel
             End If
 
         Loop While Not (ss Is Nothing)
-        Ssr.Close()
+        Finally
+            Ssr.Close()
+        End Try
     End Sub
 
     Private Sub ToolXY_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolXY.Click
@@ -272,6 +277,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolXZ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolXZ.Click
@@ -283,6 +289,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolYZ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolYZ.Click
@@ -295,6 +302,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView1.Click
@@ -305,6 +313,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView1a_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView1a.Click
@@ -315,6 +324,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView2.Click
@@ -325,6 +335,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView3.click
@@ -335,6 +346,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView3a_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView3a.Click
@@ -345,6 +357,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView4.Click
@@ -355,6 +368,7 @@ Public Class FormGraphHeel
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolBtnZukei_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnZukei.click
@@ -365,6 +379,7 @@ Public Class FormGraphHeel
         End If
         grp = PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolBtnCarline_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnCarline.click
@@ -375,6 +390,7 @@ Public Class FormGraphHeel
         End If
         grp = PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolBtnCentLine_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnCentLine.click
@@ -385,6 +401,7 @@ Public Class FormGraphHeel
         End If
         grp = PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolBtnAxis_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnAxis.click
@@ -395,6 +412,7 @@ Public Class FormGraphHeel
         End If
         grp = PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     '再描画
@@ -418,6 +436,7 @@ Public Class FormGraphHeel
         End If
         grp = PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     '描画エリアの指定
@@ -427,6 +446,7 @@ Public Class FormGraphHeel
         End If
         Dim p As Control = CType(sender, Control)
         startPoint = p.PointToScreen(New Point(e.X, e.Y))
+        endPoint = startPoint
     End Sub
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
@@ -456,7 +476,7 @@ Public Class FormGraphHeel
             For i = 0 To Me.Controls.Count - 1
                 Recg = Me.Controls.Item(i).RectangleToScreen(Me.Controls.Item(i).ClientRectangle)   ' 変換して、Rectangleオブジェクトへ代入
                 If Recg.IntersectsWith(theRectangle) Then
-                    Me.Controls.Item(i).BackColor = Color.BurlyWood
+                    Me.Controls.Item(i).Invalidate()
                 End If
             Next
             ' An empty rectangle draws nothing, so the first erase in the next drag leaves no
@@ -480,8 +500,8 @@ Public Class FormGraphHeel
             ' Zoom factor as a fraction of the picture size, e.g. a 250-pixel-wide box in a
             ' 1000-pixel picture gives xr = 0.25, and dividing Scal by it magnifies 4 times. The
             ' larger of xr and yr is kept so that the whole box fits on both axes.
-            xr = CDbl(Pos2.X - Pos1.X) / CDbl(Pwidth)
-            yr = CDbl(Pos2.Y - Pos1.Y) / CDbl(Pheight)
+            xr = Math.Abs(CDbl(Pos2.X - Pos1.X)) / CDbl(Pwidth)
+            yr = Math.Abs(CDbl(Pos2.Y - Pos1.Y)) / CDbl(Pheight)
             If xr > yr Then zr = xr Else zr = yr
 
             ' The box centre is turned into model coordinates with the old Scal, xp and yp, so
@@ -497,6 +517,7 @@ Public Class FormGraphHeel
 
             grp = PictureBox1.CreateGraphics()
             Call SlidePlot(0)
+            grp.Dispose()
             ' Clears the points so the zero checks above reject a later MouseUp without a new
             ' drag.
             startPoint = New Point(0, 0) : endPoint = New Point(0, 0)

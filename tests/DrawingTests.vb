@@ -91,16 +91,27 @@ Public Class DrawingTests
         Using g = OpenDrawing()
             Dim pb = g.PictureBox1, w = pb.Width, h = pb.Height
             Dim s0 = Scal, mx = (300 - xp) / Scal, my = (yp - 200) / Scal
-            For Each ev In {"MouseDown", "MouseMove", "MouseUp"}
-                GetType(FormGraphHeel).GetMethod("PictureBox1_" & ev, BindingFlags.Instance Or BindingFlags.NonPublic).
-                    Invoke(g, {pb, New MouseEventArgs(MouseButtons.Left, 1, If(ev = "MouseDown", 200, 400), If(ev = "MouseDown", 100, 300), 0)})
-            Next
+            Mouse(g, "MouseDown", 200, 100) : Mouse(g, "MouseMove", 400, 300) : Mouse(g, "MouseUp", 400, 300)
             Assert.Equal(s0 / Math.Max(200 / w, 200 / h), Scal, 9)
             ' the model point under the box centre (300, 200) is now at the picture centre
             Assert.InRange(xp + mx * Scal - w / 2, -1, 1)
             Assert.InRange(yp - my * Scal - h / 2, -1, 1)
+            ' the same box dragged up and to the left zooms alike
+            Dim s1 = Scal
+            Mouse(g, "MouseDown", 400, 300) : Mouse(g, "MouseMove", 200, 100) : Mouse(g, "MouseUp", 200, 100)
+            Assert.Equal(s1 / Math.Max(200 / w, 200 / h), Scal, 9)
+            ' a drag too short to zoom, then a plain click elsewhere, leaves the scale
+            Dim s2 = Scal
+            Mouse(g, "MouseDown", 100, 100) : Mouse(g, "MouseMove", 105, 105) : Mouse(g, "MouseUp", 105, 105)
+            Mouse(g, "MouseDown", 300, 300) : Mouse(g, "MouseUp", 300, 300)
+            Assert.Equal(s2, Scal)
             g.Close()
         End Using
+    End Sub
+
+    Private Shared Sub Mouse(g As FormGraphHeel, ev As String, x As Integer, y As Integer)
+        GetType(FormGraphHeel).GetMethod("PictureBox1_" & ev, BindingFlags.Instance Or BindingFlags.NonPublic).
+            Invoke(g, {g.PictureBox1, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
     <Fact>
