@@ -66,6 +66,7 @@ Public Class FormGraphLGuide
         ' Redraw with reset 0, which keeps the current zoom.
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(0)
+        grp.Dispose()
 
     End Sub
     '*------------------------------------------------------------*
@@ -219,6 +220,7 @@ Public Class FormGraphLGuide
             cir = New Circle(XA(nSlide), YA(nSlide), 8)
             FilCircl(myBrush, cir, ZA(nSlide))
         Next
+        myBrush.Dispose()
     End Sub
     Private Sub ncplot20()
         Dim inline As String
@@ -229,6 +231,7 @@ Public Class FormGraphLGuide
         ' The file holds pairs of lines: a code line, then space-separated values. It is read
         ' again in full on every redraw.
         Ssr = New System.IO.StreamReader(Curdr + "\File10")
+        Try
         myPen.color = Color.Cyan
         myPen.width = 1
         myPenD.color = Color.Yellow
@@ -275,7 +278,9 @@ Public Class FormGraphLGuide
             End If
         Loop While Not inline Is Nothing
 
-        Ssr.Close()
+        Finally
+            Ssr.Close()
+        End Try
 
     End Sub
 
@@ -288,6 +293,7 @@ Public Class FormGraphLGuide
         Call rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(1)
+        grp.Dispose()
 
     End Sub
     '*------------------------------------------------------------*
@@ -304,6 +310,7 @@ Public Class FormGraphLGuide
         grp = PictureBox1.CreateGraphics()
         ' reset 1 discards any box zoom and refits the model to the new view.
         Call SlidePlot(1)
+        grp.Dispose()
 
     End Sub
     '*------------------------------------------------------------*
@@ -319,6 +326,7 @@ Public Class FormGraphLGuide
         Call rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(1)
+        grp.Dispose()
 
     End Sub
     '*------------------------------------------------------------*
@@ -337,6 +345,7 @@ Public Class FormGraphLGuide
 
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(1)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolView1a_Click                       *
@@ -352,6 +361,7 @@ Public Class FormGraphLGuide
 
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(1)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolView2_Click                       *
@@ -367,6 +377,7 @@ Public Class FormGraphLGuide
 
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(1)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolView3_Click                       *
@@ -382,6 +393,7 @@ Public Class FormGraphLGuide
 
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(1)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolView3a_Click                       *
@@ -397,6 +409,7 @@ Public Class FormGraphLGuide
 
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(1)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolView4_Click                       *
@@ -412,6 +425,7 @@ Public Class FormGraphLGuide
 
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(1)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolBtnZukei_Click                       *
@@ -426,6 +440,7 @@ Public Class FormGraphLGuide
         End If
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(0)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolBtnCarline_Click                       *
@@ -438,6 +453,7 @@ Public Class FormGraphLGuide
         End If
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(0)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolBtnCentLine_Click                       *
@@ -450,6 +466,7 @@ Public Class FormGraphLGuide
         End If
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(0)
+        grp.Dispose()
     End Sub
     '*------------------------------------------------------------*
     '*                      ToolBtnAxis_Click                       *
@@ -462,6 +479,7 @@ Public Class FormGraphLGuide
         End If
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     '*------------------------------------------------------------*
@@ -492,6 +510,7 @@ Public Class FormGraphLGuide
         End If
         grp = PictureBox1.CreateGraphics()
         Call SlidePlot(0)
+        grp.Dispose()
 
     End Sub
     '*------------------------------------------------------------*
@@ -507,6 +526,7 @@ Public Class FormGraphLGuide
 
         'マウスのクリック位置を記録
         startPoint = con.PointToScreen(New Point(e.X, e.Y))
+        endPoint = New Point(0, 0)
     End Sub
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, _
@@ -543,12 +563,12 @@ Public Class FormGraphLGuide
                 FrameStyle.Dashed)
 
             Dim i As Integer
-            '長方形の範囲にコントロールがあるか調べ、色を変える
+            '長方形の範囲にコントロールがあるか調べ、描き直す
             For i = 0 To Me.Controls.Count - 1
                 Dim r As Rectangle = Me.Controls(i).RectangleToScreen( _
                     Me.Controls(i).ClientRectangle)
                 If r.IntersectsWith(theRectangle) Then _
-                    Me.Controls(i).BackColor = Color.BurlyWood
+                    Me.Controls(i).Invalidate()
             Next
 
 
@@ -578,8 +598,8 @@ Public Class FormGraphLGuide
             Dim xpp As Integer = Pwidth / 2
             Dim ypp As Integer = Pheight / 2
 
-            DLGx = (Pos2.X - Pos1.X) / Pwidth
-            DLGy = (Pos2.Y - Pos1.Y) / Pheight
+            DLGx = Math.Abs(Pos2.X - Pos1.X) / Pwidth
+            DLGy = Math.Abs(Pos2.Y - Pos1.Y) / Pheight
             ' Take the larger of the two ratios so the whole dragged box stays inside the picture
             ' after zooming.
             If DLGx > DLGy Then
@@ -606,6 +626,7 @@ Public Class FormGraphLGuide
 
             grp = PictureBox1.CreateGraphics()
             Call SlidePlot(0)
+            grp.Dispose()
 
             ' Clear the drag points so the next MouseUp without a new drag exits early.
             startPoint = New Point(0, 0)
