@@ -49,6 +49,7 @@ Size(0, 0))
     Private Sub ToolDisplay_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolDisplay.Click
         grp = PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
     ''' <summary>
     ''' reset = 1 recomputes the extents and the scale for a new view, which drops any mouse zoom.
@@ -183,6 +184,7 @@ Size(0, 0))
 
 
         Next i
+        myBrsh.Dispose()
     End Sub
     Private Sub ncplot20()
         'NCデータファイルからのデータを描画する
@@ -194,6 +196,7 @@ Size(0, 0))
         ' spaces. The code -9999 or the end of the file ends reading. A non-numeric code line or
         ' an empty field from a double space throws, and SlidePlot reports it in a message box.
         Ssr = New System.IO.StreamReader(Curdr & "\" & "File10")
+        Try
 
         myPen.color = Color.Cyan
         myPen.width = 1
@@ -236,7 +239,9 @@ Size(0, 0))
 
             End If
         Loop While strLine IsNot Nothing
+        Finally
         Ssr.Close()
+        End Try
 
     End Sub
    
@@ -247,6 +252,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolXZ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolXZ.Click
@@ -258,6 +264,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolYZ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolYZ.Click
@@ -270,6 +277,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
 
@@ -283,6 +291,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
     Private Sub ToolView1a_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView1a.Click
         type = 1
@@ -294,6 +303,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
 
@@ -307,6 +317,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView3.Click
@@ -319,6 +330,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView3a_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView3a.Click
@@ -331,6 +343,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
     Private Sub ToolView4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolView4.Click
         type = 1
@@ -342,6 +355,7 @@ Size(0, 0))
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics()
         SlidePlot(1)
+        grp.Dispose()
     End Sub
     Private Sub ToolBtnZukei_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnZukei.Click
         ' With CheckOnClick, Checked is already toggled when Click fires, so this reads the new
@@ -353,6 +367,7 @@ Size(0, 0))
         End If
         grp = Me.PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
     Private Sub ToolBtnCarline_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnCarline.Click
         If ToolBtnCarline.Checked = True Then
@@ -362,6 +377,7 @@ Size(0, 0))
         End If
         grp = Me.PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
     Private Sub ToolBtnCentLine_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnCentLine.Click
         If ToolBtnCentLine.Checked = True Then
@@ -371,6 +387,7 @@ Size(0, 0))
         End If
         grp = Me.PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
     Private Sub ToolBtnAxis_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolBtnAxis.Click
         If ToolBtnAxis.Checked = True Then
@@ -380,6 +397,7 @@ Size(0, 0))
         End If
         grp = Me.PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     Private Sub PictureBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
@@ -401,6 +419,7 @@ Size(0, 0))
         End If
         grp = Me.PictureBox1.CreateGraphics()
         SlidePlot(0)
+        grp.Dispose()
     End Sub
     Private Sub PictureBox1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         ' マウスの左ボタンが押された場合という条件判定
@@ -413,6 +432,7 @@ Size(0, 0))
         ' The start point is recorded for every button, but dragging starts only with the left
         ' one.
         startPoint = target.PointToScreen(New Point(e.X, e.Y))
+        endPoint = New Point(0, 0)
     End Sub
     Private Sub PictureBox1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
         If isDrag Then
@@ -448,8 +468,8 @@ Size(0, 0))
                 ' コントロールの領域が矩形と交差する場合
                 If controlRect.IntersectsWith(theRectangle) Then
 
-                    ' コントロールの色を変更
-                    Controls(i).BackColor = Color.BurlyWood
+                    ' コントロールを描き直す
+                    Controls(i).Invalidate()
 
                 End If
 
@@ -489,8 +509,8 @@ Size(0, 0))
             Me.Pheight = Me.PictureBox1.Height
             Pcx = Me.Pwidth / 2
             Pcy = Me.Pheight / 2
-            dx = (Pos2.X - Pos1.X) / Pwidth
-            dy = (Pos2.Y - Pos1.Y) / Pheight
+            dx = Math.Abs(Pos2.X - Pos1.X) / Pwidth
+            dy = Math.Abs(Pos2.Y - Pos1.Y) / Pheight
             If dx > dy Then ' スケールを大きい方にする
                 scale1 = dx
             Else
@@ -512,6 +532,7 @@ Size(0, 0))
             '表示する
             grp = PictureBox1.CreateGraphics()
             SlidePlot(0)
+            grp.Dispose()
             startPoint = New Point(0, 0)
             endPoint = New Point(0, 0)
         Catch ex As Exception
