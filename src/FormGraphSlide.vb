@@ -58,6 +58,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(0)
+        grp.Dispose()
 
     End Sub
 
@@ -189,6 +190,7 @@ Public Class FormGraphSlide
         ' More values, or an empty field from doubled spaces, throws, and the message box in
         ' SlidePlot shows the error.
         Ssr = New System.IO.StreamReader(Curdr & "\File10")
+        Try
 
         myPen.color = Color.Cyan
         myPen.width = 1
@@ -246,7 +248,9 @@ Public Class FormGraphSlide
 
         Loop While ss IsNot Nothing
 
-        Ssr.Close()
+        Finally
+            Ssr.Close()
+        End Try
 
     End Sub
 
@@ -260,6 +264,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -274,6 +279,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -289,6 +295,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -304,6 +311,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -324,6 +332,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -339,6 +348,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -354,6 +364,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -369,6 +380,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -384,6 +396,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(1)
+        grp.Dispose()
 
     End Sub
 
@@ -398,6 +411,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(0)
+        grp.Dispose()
 
     End Sub
 
@@ -412,6 +426,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(0)
+        grp.Dispose()
 
     End Sub
 
@@ -426,6 +441,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(0)
+        grp.Dispose()
 
     End Sub
 
@@ -458,6 +474,7 @@ Public Class FormGraphSlide
         grp = PictureBox1.CreateGraphics()
 
         SlidePlot(0)
+        grp.Dispose()
 
     End Sub
 
@@ -490,6 +507,7 @@ Public Class FormGraphSlide
         ' ドラッグの開始時の座標をスクリーン座標に変換して保存する。
         Dim targetControl As Control = CType(sender, Control)
         startPoint = targetControl.PointToScreen(New Point(e.X, e.Y))
+        endPoint = New Point(0, 0)
     End Sub
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
@@ -514,12 +532,12 @@ Public Class FormGraphSlide
             isDrag = False
             'theRectangleを描き直す。（消去）
             ControlPaint.DrawReversibleFrame(theRectangle, Me.BackColor, FrameStyle.Dashed)
-            '囲んでいるコントロールの背景色を変更する。
+            '囲んでいるコントロールを描き直す。
             Dim c1 As Integer
             For c1 = 0 To Me.Controls.Count - 1
                 Dim targetRect As Rectangle = Me.Controls(c1).RectangleToScreen(Me.Controls(c1).ClientRectangle)
                 If targetRect.IntersectsWith(theRectangle) Then
-                    Me.Controls(c1).BackColor = Color.BurlyWood
+                    Me.Controls(c1).Invalidate()
                 End If
             Next
 
@@ -552,8 +570,8 @@ Public Class FormGraphSlide
 
             xc = CInt(Pwidth / 2.0#) : yc = CInt(Pheight / 2.0#)
 
-            xss = CDbl(Pos2.X - Pos1.X) / Pwidth
-            yss = CDbl(Pos2.Y - Pos1.Y) / Pheight
+            xss = Abs(CDbl(Pos2.X - Pos1.X)) / Pwidth
+            yss = Abs(CDbl(Pos2.Y - Pos1.Y)) / Pheight
             If xss > yss Then rate = xss Else rate = yss
 
             ' Converts the rectangle's centre from pixels to drawing units using the old scale and
@@ -575,6 +593,7 @@ Public Class FormGraphSlide
             grp = PictureBox1.CreateGraphics()
 
             SlidePlot(0)
+            grp.Dispose()
 
             startPoint = New Point(0, 0)
             endPoint = New Point(0, 0)
