@@ -53,6 +53,7 @@ Public Class FormGraphSokumen
         ' e.Graphics in any case.
         grp = PictureBox1.CreateGraphics
         SlidePlot(0)
+        grp.Dispose()
     End Sub
     Private Sub SlidePlot(ByVal reset As Integer)
         Try
@@ -148,6 +149,7 @@ Public Class FormGraphSokumen
             cr = New Circle(XA(i), YA(i), 8)
             FilCircl(sb1, cr, ZA(i))
         Next
+        sb1.Dispose()
     End Sub
     '-------------------------------------------------------------------
     Private Sub ncplot20()
@@ -160,6 +162,7 @@ Public Class FormGraphSokumen
         ' File10 holds pairs of lines, a record code and then its numbers. The code -9999 or the
         ' end of the file stops reading.
         Ssr = New StreamReader(Curdr + "\File10")
+        Try
         myPen.color = Color.Cyan
         myPen.width = 1
         myPenD.color = Color.Yellow
@@ -196,7 +199,9 @@ Public Class FormGraphSokumen
                 dspArc(a)
             End If
         Loop Until txt Is Nothing
-        Ssr.Close()
+        Finally
+            Ssr.Close()
+        End Try
     End Sub
     '-----------------------------------------------------------------------
     Private Sub ToolXY_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolXY.Click
@@ -208,6 +213,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolXZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolXZ.Click
@@ -217,6 +223,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolYZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolYZ.Click
@@ -227,6 +234,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolView1.Click
@@ -237,6 +245,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
     Private Sub ToolView1a_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolView1a.Click
         type = 1
@@ -246,6 +255,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolView2.Click
@@ -256,6 +266,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolView3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolView3.Click
@@ -266,6 +277,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
     Private Sub ToolView3a_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolView3a.Click
         type = 1
@@ -275,6 +287,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
     Private Sub ToolView4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolView4.Click
         type = 1
@@ -284,6 +297,7 @@ Public Class FormGraphSokumen
         rot3dp(ia, angL)
         grp = PictureBox1.CreateGraphics
         SlidePlot(1)
+        grp.Dispose()
     End Sub
     '-----------------------------------------------------------------------
     Private Sub ToolBtnZukei_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBtnZukei.Click
@@ -294,6 +308,7 @@ Public Class FormGraphSokumen
         End If
         grp = PictureBox1.CreateGraphics
         SlidePlot(0)
+        grp.Dispose()
     End Sub
     Private Sub ToolBtnCarline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBtnCarline.Click
         If ToolBtnCarline.Checked Then
@@ -303,6 +318,7 @@ Public Class FormGraphSokumen
         End If
         grp = PictureBox1.CreateGraphics
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolBtnCentLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBtnCentLine.Click
@@ -313,6 +329,7 @@ Public Class FormGraphSokumen
         End If
         grp = PictureBox1.CreateGraphics
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     Private Sub ToolBtnAxis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBtnAxis.Click
@@ -323,6 +340,7 @@ Public Class FormGraphSokumen
         End If
         grp = PictureBox1.CreateGraphics
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
@@ -342,6 +360,7 @@ Public Class FormGraphSokumen
         End If
         grp = PictureBox1.CreateGraphics
         SlidePlot(0)
+        grp.Dispose()
     End Sub
 
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
@@ -350,6 +369,7 @@ Public Class FormGraphSokumen
         End If
         Dim myControl As Control = CType(sender, Control)
         startPoint = myControl.PointToScreen(New Point(e.X, e.Y))
+        endPoint = New Point(0, 0)
     End Sub
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
@@ -379,7 +399,7 @@ Public Class FormGraphSokumen
             For i As Integer = 0 To Me.Controls.Count - 1
                 Dim controlRect As Rectangle = Me.Controls(i).RectangleToScreen(Me.Controls(i).ClientRectangle)
                 If controlRect.IntersectsWith(theRectangle) Then
-                    Me.Controls(i).BackColor = Color.BurlyWood
+                    Me.Controls(i).Invalidate()
                 End If
             Next
 
@@ -410,8 +430,8 @@ Public Class FormGraphSokumen
             cnt = Pwidth / 2
             Dim pp As Integer = Pheight / 2
 
-            Pw = (Pos2.X - Pos1.X) / Pwidth
-            Ph = (Pos2.Y - Pos1.Y) / Pheight
+            Pw = Math.Abs(Pos2.X - Pos1.X) / Pwidth
+            Ph = Math.Abs(Pos2.Y - Pos1.Y) / Pheight
             If Pw > Ph Then Pscal = Pw Else Pscal = Ph
 
             ' dx and dh must be taken with the old Scal, xp and yp, before Scal changes below.
@@ -432,6 +452,7 @@ Public Class FormGraphSokumen
 
             grp = PictureBox1.CreateGraphics
             SlidePlot(0)
+            grp.Dispose()
 
             'Rectangleの初期化
             startPoint = New Point(0, 0)
