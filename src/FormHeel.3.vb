@@ -22,6 +22,7 @@ Partial Public Class FormHeel
             End If
             Return False
         End If
+        Try
         CutterD = CDbl(txtDia.Text)
         If CutterD <= 0 Then        '割り算が出来るか？
             If English = True Then
@@ -133,6 +134,14 @@ Partial Public Class FormHeel
             End If
             Return False
         End If
+        Catch ex As InvalidCastException
+            If English = True Then
+                MsgBox("There is data that is not a number.", MsgBoxStyle.OkOnly, "Error!")
+            Else
+                MsgBox("数値以外のデータがあります。", MsgBoxStyle.OkOnly, "エラー！")
+            End If
+            Return False
+        End Try
 
         If RdoBtnYes.Checked = True Then
             ' G92 is a 0/1 switch taken from the radio button.
@@ -197,7 +206,7 @@ Partial Public Class FormHeel
             Else
                 ' Only the first character of the side cell is kept, upper-cased, so "l" or "Left"
                 ' both count as L.
-                ch1 = CChar(strc1.ToUpper)
+                ch1 = CChar(UCase(strc1))
                 If CStr(ch1) <> "L" And CStr(ch1) <> "R" And CStr(ch1) <> "T" And CStr(ch1) <> "B" Then
                     If English = True Then
                         Call MessageBox.Show("Direction is not L(Left),R(Right),T(Top),B(Bottom).", "Error!")
