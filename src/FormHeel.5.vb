@@ -82,10 +82,11 @@ Partial Public Class FormHeel
             Sw.WriteLine(txtFileC2.Text)
             Sw.Close()
             'Heelファイル
-            Dim SW2 As New System.IO.StreamWriter(Curdr & "\HeelData.ini")
+            Using SW2 As New System.IO.StreamWriter(Curdr & "\HeelData.ini")
             Num2 = DataGridView1.RowCount
             For i = 0 To Num2 - 1
                 strc1 = CType(DataGridView1(0, i).Value, String)         'CW or CCW
+                If strc1 Is Nothing Then strc1 = "0"
                 Xv = CType(DataGridView1(1, i).Value, Double)
                 Yv = CType(DataGridView1(2, i).Value, Double)
                 Zv = CType(DataGridView1(3, i).Value, Double)                    'Z
@@ -106,6 +107,7 @@ Partial Public Class FormHeel
                 SW2.WriteLine(ch1 & " " & Xv & " " & Yv & " " & Zv & " " & Wv & " " & W2v & " " & L1v & " " & L2v)
             Next
             SW2.Close()
+            End Using
         Catch ex As Exception
             If English = True Then
                 MsgBox(Curdr & "Heel.ini or HeelData.ini file is can't Write." & vbCrLf & ex.Message, , "Error!")
@@ -175,7 +177,7 @@ Partial Public Class FormHeel
                 SR.Close()
             End If
             If System.IO.File.Exists(Curdr & "\HeelData.ini") = True Then
-                Dim SR As New System.IO.StreamReader(Curdr & "\HeelData.ini")
+                Using SR As New System.IO.StreamReader(Curdr & "\HeelData.ini")
                 i = 0
                 Do
                     item = SR.ReadLine
@@ -198,6 +200,7 @@ Partial Public Class FormHeel
                     i = i + 1
                 Loop
                 SR.Close()
+                End Using
             End If
             ' Captions are replaced only for English; otherwise the designer text stays.
             If English = True Then
@@ -304,6 +307,7 @@ Partial Public Class FormHeel
             Exit Sub
         End If
         GraphForm.ShowDialog()
+        GraphForm.Dispose()
     End Sub
     '------------------------------------------------------------------------------
     '機能：仕上のグラフ表示
@@ -336,6 +340,7 @@ Partial Public Class FormHeel
             Exit Sub
         End If
         GraphForm.ShowDialog()
+        GraphForm.Dispose()
     End Sub
     '------------------------------------------------------------------------------
     '機能：荒取りチェックのグラフ表示
@@ -368,6 +373,7 @@ Partial Public Class FormHeel
             Exit Sub
         End If
         GraphForm.ShowDialog()
+        GraphForm.Dispose()
     End Sub
     '------------------------------------------------------------------------------
     '機能：仕上チェックのグラフ表示
@@ -400,6 +406,7 @@ Partial Public Class FormHeel
             Exit Sub
         End If
         GraphForm.ShowDialog()
+        GraphForm.Dispose()
     End Sub
     '------------------------------------------------------------------------------
     '機能：Zデータ入力
@@ -440,6 +447,7 @@ Partial Public Class FormHeel
         End If
 
         ' A blank box leaves its column unchanged. txtAP fills W2, which is column 5.
+        Try
         If txtZ.Text <> "" Then
             z = CType(txtZ.Text, Double)
             For i = 0 To Num - 1
@@ -471,6 +479,9 @@ Partial Public Class FormHeel
                 DataGridView1(7, i).Value = z
             Next
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
     '------------------------------------------------------------------------------
     '機能：NCデータ読込
@@ -483,6 +494,7 @@ Partial Public Class FormHeel
         Dim Out(7) As Double
         Dim tani As Double
         Dim Loopcount As Integer
+        Dim StartCount As Integer
 
         Try
             ' The radio choices are copied to DataUnit and NCflag here, so the import follows the
@@ -516,6 +528,7 @@ Partial Public Class FormHeel
             End If
             Ssr = New IO.StreamReader(FN)
             Loopcount = DataGridView1.RowCount - 1
+            StartCount = Loopcount
             Do
                 StrLine = Ssr.ReadLine
                 If StrLine Is Nothing Then Exit Do
@@ -562,9 +575,9 @@ Partial Public Class FormHeel
             Loop
             Ssr.Close()
             If English = True Then
-                MsgBox(Loopcount & " lines are read.")
+                MsgBox((Loopcount - StartCount) & " lines are read.")
             Else
-                MsgBox(Loopcount & " 件読み込みました。")
+                MsgBox((Loopcount - StartCount) & " 件読み込みました。")
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -605,7 +618,7 @@ Partial Public Class FormHeel
         k = 0
         idx = 0
         ' A line starting with "(" is an NC comment. Leaving here with idx = 0 returns False.
-        If StrLine.Substring(N, 1) = "(" Then GoTo exitHandler        'Comment
+        If StrLine = "" OrElse StrLine.Substring(N, 1) = "(" Then GoTo exitHandler        'Comment
         ' Slots the line does not supply stay 0. The caller drops a point whose X, Y and Z are all
         ' 0.
         For j = 1 To Nb
