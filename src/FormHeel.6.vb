@@ -63,6 +63,7 @@ Partial Public Class FormHeel
 
         Dlgd.LblFile.Text = txtFile.Text
         Dlgd.ShowDialog()
+        Dlgd.Dispose()
 
     End Sub
 
@@ -95,6 +96,7 @@ Partial Public Class FormHeel
 
         Dlgd.LblFile.Text = txtFile2.Text
         Dlgd.ShowDialog()
+        Dlgd.Dispose()
 
     End Sub
 #End Region
@@ -102,7 +104,7 @@ Partial Public Class FormHeel
 #Region "ファイル書込み"
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
         Dim X1 As Integer
-        Dim sw As StreamWriter
+        Dim sw As StreamWriter = Nothing
         Try
 
             SaveFileDialog1.FileName = "HeelGuideData"
@@ -142,6 +144,7 @@ Partial Public Class FormHeel
             sw.Close()
 
         Catch ex As Exception
+            If sw IsNot Nothing Then sw.Close()
             MsgBox(ex.Message)
         End Try
 
