@@ -30,6 +30,7 @@ Partial Public Class FormHeelC
             End If
             Return False
         End If
+        Try
         CutterD = CDbl(txtDia.Text)
         If CutterD <= 0 Then
             If English = True Then
@@ -181,7 +182,7 @@ Partial Public Class FormHeelC
             End If
             ' Assigning the upper-cased string to a Char keeps only its first character, so "left"
             ' is accepted as "L".
-            ch1 = strc1.ToUpper
+            ch1 = (strc1 & "").ToUpper
             If ch1 <> "L" And ch1 <> "R" And ch1 <> "T" And ch1 <> "B" Then
                 If English = True Then
                     MessageBox.Show("Direction is not L(Left),R(Right),T(Top),B(Bottom).", "Error!")
@@ -243,5 +244,13 @@ Partial Public Class FormHeelC
         End If
 
         Return True
+        Catch ex As InvalidCastException
+            If English = True Then
+                MsgBox("There is data that is not a number.", vbOKOnly, "Error!")
+            Else
+                MsgBox("数値以外のデータがあります。", vbOKOnly, "エラー！")
+            End If
+            Return False
+        End Try
     End Function
 End Class
