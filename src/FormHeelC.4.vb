@@ -86,10 +86,12 @@ Partial Public Class FormHeelC
             Dim sw2 As StreamWriter = New StreamWriter(Curdr & "\HeelDataC.ini")
 
             Dim Rn As Integer
+            Try
             Num2 = DataGridView1.RowCount
             For Rn = 0 To Num2 - 1
 
                 strc1 = DataGridView1(0, Rn).Value
+                If strc1 Is Nothing Then strc1 = "0"
                 Xv = DataGridView1(1, Rn).Value
                 Yv = DataGridView1(2, Rn).Value
                 Zv = DataGridView1(3, Rn).Value
@@ -110,7 +112,9 @@ Partial Public Class FormHeelC
 
             Next
 
+            Finally
             sw2.Close()
+            End Try
 
         Catch ex As Exception
 
@@ -195,6 +199,8 @@ Partial Public Class FormHeelC
                 Dim buf() As String
                 Dim Rn As Integer = 0
 
+                Try
+
                 Do
                     str = sr.ReadLine()
                     If str Is Nothing Then
@@ -218,7 +224,9 @@ Partial Public Class FormHeelC
 
                 Loop
 
+                Finally
                 sr.Close()
+                End Try
 
             End If
 
@@ -348,6 +356,7 @@ Partial Public Class FormHeelC
 
 
         FG2.ShowDialog()
+        FG2.Dispose()
 
     End Sub
 
@@ -397,6 +406,7 @@ Partial Public Class FormHeelC
 
 
         FG2.ShowDialog()
+        FG2.Dispose()
 
     End Sub
     '-----------------------------------------------------------------
@@ -440,6 +450,7 @@ Partial Public Class FormHeelC
 
 
         FG2.ShowDialog()
+        FG2.Dispose()
 
     End Sub
     Private Sub BtnDisp4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp4.Click
@@ -482,6 +493,7 @@ Partial Public Class FormHeelC
 
 
         FG2.ShowDialog()
+        FG2.Dispose()
 
     End Sub
     '-------------------------------------------------------------------
@@ -527,9 +539,10 @@ Partial Public Class FormHeelC
 
         ' Each box fills one column for rows 0 to Num-1: Z goes to column 3, W to W1, AP to W2,
         ' and L1 and L2 to columns 6 and 7. An empty box leaves its column unchanged.
+        Try
         If txtZ.Text <> "" Then
-            ' The text converts to Double implicitly, so text that is not a number raises an
-            ' exception here.
+            ' The text converts to Double implicitly; text that is not a number raises an
+            ' exception, which the Catch below shows.
             Vz = txtZ.Text
             Dim Rn2 As Integer
             For Rn2 = 0 To Num - 1
@@ -568,6 +581,9 @@ Partial Public Class FormHeelC
                 DataGridView1(7, Rn2).Value = Vz
             Next
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
     End Sub
     '------------------------------------------------------------------------
@@ -577,7 +593,7 @@ Partial Public Class FormHeelC
         Dim FileName As String
         Dim Out(7) As Double
         Dim tani As Double
-        Dim inum As Integer
+        Dim inum, inum0 As Integer
         Dim f15 As Integer
 
         Try
@@ -619,6 +635,7 @@ Partial Public Class FormHeelC
             ' Read rows are appended after the existing ones. inum starts at RowCount - 1, which
             ' is the index Rows.Add gives when the grid keeps its empty new row last.
             inum = DataGridView1.RowCount - 1
+            inum0 = inum
 
             Do
                 '１行読み込み
@@ -687,12 +704,11 @@ Partial Public Class FormHeelC
 
             Ssr.Close()
 
-            ' inum now counts all data rows in the grid, including rows that were there before
-            ' this read.
+            ' inum now counts all data rows in the grid; inum - inum0 are the rows this read added.
             If English = True Then
-                MsgBox(inum & " lines are read.")
+                MsgBox((inum - inum0) & " lines are read.")
             Else
-                MsgBox(inum & " 件読み込みました。")
+                MsgBox((inum - inum0) & " 件読み込みました。")
             End If
 
         Catch ex As Exception
