@@ -78,6 +78,7 @@ Partial Public Class FormHeelC
 
         dlg.LblFile.Text = txtFile.Text
         dlg.ShowDialog()
+        dlg.Dispose()
 
     End Sub
 
@@ -112,13 +113,14 @@ Partial Public Class FormHeelC
 
         dlg.LblFile.Text = txtFile2.Text
         dlg.ShowDialog()
+        dlg.Dispose()
 
     End Sub
 
 
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
 
-        Dim sw As StreamWriter
+        Dim sw As StreamWriter = Nothing
         Dim MId As Integer
 
         Try
@@ -160,6 +162,7 @@ Partial Public Class FormHeelC
             sw.Close()
 
         Catch ex As Exception
+            If sw IsNot Nothing Then sw.Close()
             MsgBox(ex.Message)
         End Try
 
