@@ -19,6 +19,19 @@ Partial Public Class FormLGuide
             Return False
         End If
 
+        If Not IsNumeric(txtZrapid.Text) Or Not IsNumeric(txtZFchange.Text) Or _
+            Not IsNumeric(txtZFchange2.Text) Or Not IsNumeric(txtApproach.Text) Or _
+            Not IsNumeric(txtDia.Text) Or Not IsNumeric(txtD.Text) Or Not IsNumeric(txtFeed.Text) Or _
+            Not IsNumeric(txtSpeed.Text) Or Not IsNumeric(txtPitch.Text) Or _
+            Not IsNumeric(txtDia2.Text) Or Not IsNumeric(txtD2.Text) Or Not IsNumeric(txtFeed2.Text) Or _
+            Not IsNumeric(txtSpeed2.Text) Or Not IsNumeric(txtKaisu.Text) Or Not IsNumeric(txtFeed3.Text) Then
+            If English = True Then
+                MsgBox("There is data that is not a number.", , "Error!")
+            Else
+                MsgBox("数値以外のデータがあります。", , "エラー！")
+            End If
+            Return False
+        End If
 
         CutterD = txtDia.Text       '加工物用切削Dia
 
@@ -213,7 +226,7 @@ Partial Public Class FormLGuide
             If Xv = 0 And Yv = 0 And Zv = 0 And Wv = 0 And W2v = 0 Then Exit For
 
             '検証　正常か？
-            ch1 = strc1.ToUpper
+            ch1 = (strc1 & "").ToUpper
 
             If (ch1 = "A") = False And (ch1 = "B") = False And (ch1 = "C") = False And (ch1 = "D") = False Then
                 If English = True Then
