@@ -42,6 +42,7 @@ Partial Public Class FormLGuide
 
         Dim r As Integer
         Dim stream As StreamWriter
+        Dim stream1 As StreamWriter = Nothing
         Try
             ' LGuide.ini holds one value per line in a fixed order: 15 text boxes, the G92 flag,
             ' the unit code, the NC flag, then five paths. Load reads the same order, so a change
@@ -94,11 +95,12 @@ Partial Public Class FormLGuide
             stream.WriteLine(txtFileC2.Text)
             stream.Close()
 
-            Dim stream1 As StreamWriter = New StreamWriter(Curdr & "\LGuideData.ini")
+            stream1 = New StreamWriter(Curdr & "\LGuideData.ini")
             Num2 = DataGridView1.RowCount
 
             For r = 0 To Num2 - 1
                 strc1 = DataGridView1(0, r).Value
+                If strc1 Is Nothing Then strc1 = "0"
                 Xv = DataGridView1(1, r).Value
                 Yv = DataGridView1(2, r).Value
                 Zv = DataGridView1(3, r).Value
@@ -128,6 +130,7 @@ Partial Public Class FormLGuide
             Else
                 MsgBox(Curdr & "LGuide.ini または、LGuideData.iniファイルが書き込めません。" & vbCrLf & ex.Message, vbOKOnly, "エラー！")
             End If
+            If stream1 IsNot Nothing Then stream1.Close()
         End Try
     End Sub
 
@@ -140,6 +143,7 @@ Partial Public Class FormLGuide
         Dim strline As String
         Dim row As Integer
         Dim vformatstring As String()
+        Dim stream1 As StreamReader = Nothing
 
         ' The ini files sit in the program folder. Curdr must be set before any path is built, and
         ' FormClosing reuses it.
@@ -198,7 +202,7 @@ Partial Public Class FormLGuide
             End If
 
             If File.Exists(Curdr & "\LGuideData.ini") Then
-                Dim stream1 As StreamReader = New StreamReader(Curdr & "\LGuideData.ini")
+                stream1 = New StreamReader(Curdr & "\LGuideData.ini")
 
                 row = 0
                 Do
@@ -308,6 +312,7 @@ Partial Public Class FormLGuide
             Else
                 MsgBox(Curdr & "\LGuide.iniまたは、\LGuideData.iniファイルが読めません。" & vbCrLf & ex.Message)
             End If
+            If stream1 IsNot Nothing Then stream1.Close()
         End Try
     End Sub
 
@@ -355,6 +360,7 @@ Partial Public Class FormLGuide
             End If
 
             Form1.ShowDialog()
+            Form1.Dispose()
         End If
     End Sub
 
@@ -392,6 +398,7 @@ Partial Public Class FormLGuide
             End If
 
             Form1.ShowDialog()
+            Form1.Dispose()
         End If
     End Sub
 
@@ -429,6 +436,7 @@ Partial Public Class FormLGuide
             End If
 
             Form1.ShowDialog()
+            Form1.Dispose()
         End If
     End Sub
 
@@ -466,6 +474,7 @@ Partial Public Class FormLGuide
             End If
 
             Form1.ShowDialog()
+            Form1.Dispose()
         End If
     End Sub
 #End Region
@@ -519,6 +528,7 @@ Partial Public Class FormLGuide
 
         ' An empty box leaves its column as it is. txtZ fills Z (3), txtW fills W1 (4), txtAP
         ' fills W2 (5), txtL1 fills L1 (6) and txtL2 fills L2 (7).
+        Try
         If txtZ.Text <> "" Then
             V = txtZ.Text
 
@@ -558,6 +568,9 @@ Partial Public Class FormLGuide
                 DataGridView1(7, r).Value = V
             Next
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
     End Sub
 
@@ -669,9 +682,9 @@ Partial Public Class FormLGuide
             Ssr.Close()
 
             If English = True Then
-                MsgBox(row & " lines are read.")
+                MsgBox((row - rMax) & " lines are read.")
             Else
-                MsgBox(row & " 件読み込みました。")
+                MsgBox((row - rMax) & " 件読み込みました。")
             End If
 
         Catch ex As Exception
