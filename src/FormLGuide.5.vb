@@ -73,6 +73,7 @@ Partial Public Class FormLGuide
             End If
             dlg.LblFile.Text = txtFile.Text
             dlg.ShowDialog()
+            dlg.Dispose()
         End If
 
     End Sub
@@ -105,6 +106,7 @@ Partial Public Class FormLGuide
             End If
             dlg.LblFile.Text = txtFile2.Text
             dlg.ShowDialog()
+            dlg.Dispose()
         End If
 
 
@@ -119,7 +121,7 @@ Partial Public Class FormLGuide
             End If
 
             ' New a class.
-            Dim sw As New StreamWriter(SaveFileDialog1.FileName)
+            Using sw As New StreamWriter(SaveFileDialog1.FileName)
             Num2 = DataGridView1.RowCount
             For j1 As Integer = 0 To Num2 - 1
 
@@ -148,6 +150,7 @@ Partial Public Class FormLGuide
 
             Next
             sw.Close()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)      ' エラーがあれば、それを表示する。
         End Try
