@@ -24,6 +24,21 @@ Partial Public Class FormLGuideC
             Exit Function
         End If
 
+        If Not IsNumeric(txtZrapid.Text) Or Not IsNumeric(txtZFchange.Text) Or _
+            Not IsNumeric(txtZFchange2.Text) Or Not IsNumeric(txtApproach.Text) Or _
+            Not IsNumeric(txtDia.Text) Or Not IsNumeric(txtD.Text) Or Not IsNumeric(txtFeed.Text) Or _
+            Not IsNumeric(txtSpeed.Text) Or Not IsNumeric(txtPitch.Text) Or _
+            Not IsNumeric(txtDia2.Text) Or Not IsNumeric(txtD2.Text) Or Not IsNumeric(txtFeed2.Text) Or _
+            Not IsNumeric(txtSpeed2.Text) Or Not IsNumeric(txtKaisu.Text) Or Not IsNumeric(txtFeed3.Text) Then
+            If English Then
+                MsgBox("There is data that is not a number.", , "Error!")
+            Else
+                MsgBox("数値以外のデータがあります。", , "エラー！")
+            End If
+            analysis = False
+            Exit Function
+        End If
+
         ' 工具径
         CutterD = CDbl(txtDia.Text)
         If CutterD <= 0 Then
@@ -216,7 +231,7 @@ Partial Public Class FormLGuideC
 
             ' CChar keeps only the first character of the cell text. After upper-casing, "ab" is
             ' read as direction A.
-            ch1 = CChar(strc1.ToUpper)
+            ch1 = CChar((strc1 & "").ToUpper)
             If CStr(ch1) <> "A" And CStr(ch1) <> "B" And CStr(ch1) <> "C" And CStr(ch1) <> "D" Then
                 If English Then
                     MessageBox.Show("Direction is not A(right up),B(left up),C(left down),D(right down).", "Error!")
