@@ -67,12 +67,13 @@ Partial Public Class FormLGuideC
             sw.WriteLine(txtFileC2.Text)
             sw.Close()
 
-            Dim sw1 As New StreamWriter(Curdr & "\LGuideDataC.ini")
+            Using sw1 As New StreamWriter(Curdr & "\LGuideDataC.ini")
             ' Rows are saved only up to the first row whose X, Y, Z, W1 and W2 are all zero. That
             ' row and every row after it are dropped, whatever L1 and L2 hold.
             Num2 = DataGridView1.RowCount
             For i = 0 To Num2 - 1
                 strc1 = DataGridView1.Item(0, i).Value
+                If strc1 Is Nothing Then strc1 = "0"
                 Xv = DataGridView1.Item(1, i).Value
                 Yv = DataGridView1.Item(2, i).Value
                 Zv = DataGridView1.Item(3, i).Value
@@ -91,6 +92,7 @@ Partial Public Class FormLGuideC
             Next
 
             sw1.Close()
+            End Using
 
         Catch ex As Exception
             If English = True Then
@@ -168,7 +170,7 @@ Partial Public Class FormLGuideC
             If File.Exists(Curdr & "\LGuideDataC.ini") = True Then
                 ' Each line needs eight space-separated fields. A missing field or a non-numeric
                 ' one throws, and the Catch below then stops the load.
-                Dim sr As New StreamReader(Curdr & "\LGuideDataC.ini")
+                Using sr As New StreamReader(Curdr & "\LGuideDataC.ini")
 
                 i = 0
                 Do
@@ -189,6 +191,7 @@ Partial Public Class FormLGuideC
                     i = i + 1
                 Loop
                 sr.Close()
+                End Using
             End If
 
             If English = True Then
@@ -292,6 +295,7 @@ Partial Public Class FormLGuideC
                 Exit Sub
             End If
             f.ShowDialog()
+            f.Dispose()
         End If
 
     End Sub
@@ -321,6 +325,7 @@ Partial Public Class FormLGuideC
                 Exit Sub
             End If
             f.ShowDialog()
+            f.Dispose()
         End If
 
     End Sub
@@ -350,6 +355,7 @@ Partial Public Class FormLGuideC
                 Exit Sub
             End If
             f.ShowDialog()
+            f.Dispose()
         End If
 
     End Sub
@@ -379,6 +385,7 @@ Partial Public Class FormLGuideC
                 Exit Sub
             End If
             f.ShowDialog()
+            f.Dispose()
         End If
 
     End Sub
@@ -418,6 +425,7 @@ Partial Public Class FormLGuideC
 
         ' An empty box leaves its column unchanged. Z goes to column 3, W to W1 in column 4, AP to
         ' W2 in column 5, L1 to column 6 and L2 to column 7.
+        Try
         If Not txtZ.Text = "" Then
             zz = CDbl(txtZ.Text)
             For i = 0 To Num - 1
@@ -452,6 +460,9 @@ Partial Public Class FormLGuideC
                 DataGridView1.Item(7, i).Value = zz
             Next
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
     End Sub
 
@@ -461,7 +472,7 @@ Partial Public Class FormLGuideC
         Dim ss1 As String
         Dim AA(7) As Double
         Dim tani As Double
-        Dim j As Integer, Cycle As Integer
+        Dim j As Integer, j0 As Integer, Cycle As Integer
 
         Try
 
@@ -497,9 +508,10 @@ Partial Public Class FormLGuideC
             'ファイルオープン
             Ssr = New StreamReader(fn)
 
-            ' New rows are appended after those already in the grid, so the count shown at the end
-            ' includes rows present before this read.
+            ' New rows are appended after those already in the grid; the count shown at the end
+            ' leaves those out.
             j = DataGridView1.RowCount - 1
+            j0 = j
             Do
                 ss1 = Ssr.ReadLine()
                 If ss1 Is Nothing Then Exit Do  'ファイルが終わり
@@ -550,9 +562,9 @@ Partial Public Class FormLGuideC
             'ファイルクローズ
             Ssr.Close()
             If English = True Then
-                MsgBox(j & " lines are read.")
+                MsgBox((j - j0) & " lines are read.")
             Else
-                MsgBox(j & " 件読み込みました。")
+                MsgBox((j - j0) & " 件読み込みました。")
             End If
 
         Catch ex As Exception
@@ -589,7 +601,7 @@ Partial Public Class FormLGuideC
         j = 0
         m = 0
         n = 0
-        If StrLine.Substring(j, 1) <> "(" Then
+        If StrLine.Length > 0 AndAlso StrLine.Substring(j, 1) <> "(" Then
             'X,Yの有無
             For c1 = 1 To Nb
                 Out(c1) = 0
