@@ -72,6 +72,7 @@ Partial Public Class FormLGuideC
         Dlg.LblFile.Text = txtFile.Text
 
         Dlg.ShowDialog()
+        Dlg.Dispose()
     End Sub
 
     Private Sub BtnTimeS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTimeS.Click
@@ -104,11 +105,12 @@ Partial Public Class FormLGuideC
         Dlg.LblFile.Text = txtFile2.Text
 
         Dlg.ShowDialog()
+        Dlg.Dispose()
 
     End Sub
 
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
-        Dim sw As StreamWriter
+        Dim sw As StreamWriter = Nothing
         Dim I As Integer
         Try
             SaveFileDialog1.FileName = "LGuideData"
@@ -144,6 +146,8 @@ Partial Public Class FormLGuideC
             sw.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If sw IsNot Nothing Then sw.Close()
         End Try
     End Sub
 
