@@ -8,6 +8,7 @@ Imports Slide_UserMath
 ''' </summary>
 Public Class FormMain
     Dim objMutex As Mutex
+    Dim SecondCopy As Boolean = False
 
     Private Sub btnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
 
@@ -20,15 +21,21 @@ Public Class FormMain
 
     Private Sub FormMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The line order must match the reads in FormMain_Load.
-        Dim SW As StreamWriter = New StreamWriter(Curdr & "\" & "Parameter.ini")
+        If Not SecondCopy Then
+            Try
+                Dim SW As StreamWriter = New StreamWriter(Curdr & "\" & "Parameter.ini")
 
-        SW.WriteLine(UseEditor)
-        SW.WriteLine(FastX)
-        SW.WriteLine(FastY)
-        SW.WriteLine(FastZ)
-        SW.WriteLine(G00Hosei)
-        SW.WriteLine(G01Hosei)
-        SW.Close()
+                SW.WriteLine(UseEditor)
+                SW.WriteLine(FastX)
+                SW.WriteLine(FastY)
+                SW.WriteLine(FastZ)
+                SW.WriteLine(G00Hosei)
+                SW.WriteLine(G01Hosei)
+                SW.Close()
+            Catch ex As Exception
+                MsgBox(Curdr & "\" & "Parameter.ini" + vbCrLf + ex.Message)
+            End Try
+        End If
 
 
         objMutex.Close()
@@ -52,8 +59,10 @@ Public Class FormMain
                 MessageBox.Show("すでにアプリケーションが起動しています。")
             End If
 
-            ' Close does not leave this Sub; the rest of Load still runs.
+            ' Close does not leave this Sub, so Exit Sub ends Load here.
+            SecondCopy = True
             Me.Close()
+            Exit Sub
         End If
 
         Try
