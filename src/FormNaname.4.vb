@@ -63,7 +63,7 @@ Partial Public Class FormNaname
             'NanameData.ini 書込み
 
 
-            Dim sw2 As New System.IO.StreamWriter(Curdr & "\NanameData.ini")
+            Using sw2 As New System.IO.StreamWriter(Curdr & "\NanameData.ini")
 
             ' RowCount counts every grid row; the stop test below decides how many of them are
             ' saved.
@@ -89,7 +89,7 @@ Partial Public Class FormNaname
                 ' order 0 to 9. Load splits on a single space and reads all ten.
                 sw2.WriteLine(AngV & " " & Xv & " " & Yv & " " & Zv & " " & W1v & " " & W2v & " " & W3v & " " & APv & " " & L1v & " " & L2v)
             Next
-            sw2.Close()
+            End Using
 
 
         Catch ex As Exception
@@ -171,7 +171,7 @@ Partial Public Class FormNaname
 
             If System.IO.File.Exists(Curdr & "\NanameData.ini") = True Then
 
-                Dim sr2 As New System.IO.StreamReader(Curdr & "\NanameData.ini")
+                Using sr2 As New System.IO.StreamReader(Curdr & "\NanameData.ini")
 
                 i = 0
                 Do
@@ -197,7 +197,7 @@ Partial Public Class FormNaname
                     DataGridView1.Item(9, i).Value = CDbl(s(9))
                     i = i + 1
                 Loop
-                sr2.Close()
+                End Using
 
             End If
 
@@ -312,6 +312,7 @@ Partial Public Class FormNaname
             Exit Sub
         End If
         Fgrph.ShowDialog() '表示
+        Fgrph.Dispose()
     End Sub
     Private Sub BtnDisp2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp2.Click
         Dim Fgrph As New FormGraphNaname
@@ -338,6 +339,7 @@ Partial Public Class FormNaname
             Exit Sub
         End If
         Fgrph.ShowDialog() '表示
+        Fgrph.Dispose()
     End Sub
     Private Sub BtnDisp3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp3.Click
         Dim Fgrph As New FormGraphNaname
@@ -368,6 +370,7 @@ Partial Public Class FormNaname
             Exit Sub
         End If
         Fgrph.ShowDialog() '表示
+        Fgrph.Dispose()
     End Sub
     Private Sub BtnDisp4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp4.Click
         Dim Fgrph As New FormGraphNaname
@@ -394,6 +397,7 @@ Partial Public Class FormNaname
             Exit Sub
         End If
         Fgrph.ShowDialog() '表示
+        Fgrph.Dispose()
     End Sub
 #End Region
 
@@ -440,6 +444,7 @@ Partial Public Class FormNaname
         End If
 
         ' CDbl needs numeric text in each non-empty box.
+        Try
         If txtZ.Text <> "" Then
             z = CDbl(txtZ.Text)
             For i = 0 To Num - 1
@@ -482,6 +487,9 @@ Partial Public Class FormNaname
                 DataGridView1.Item(9, i).Value = z
             Next
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
     End Sub
 
@@ -493,6 +501,7 @@ Partial Public Class FormNaname
         Dim Su As Double
         Dim i As Integer
         Dim fstep As Integer
+        Dim i0 As Integer
 
         'エラーを捕捉する
         Try
@@ -533,8 +542,9 @@ Partial Public Class FormNaname
             Ssr = New StreamReader(FName)
 
             ' i starts at the index where the next added row will land, so new points go after the
-            ' existing rows. i ends as that index, which the message below reports.
+            ' existing rows. The message below reports how many rows were added.
             i = DataGridView1.RowCount - 1
+            i0 = i
             Do
                 buffer = Ssr.ReadLine
                 If buffer Is Nothing Then Exit Do
@@ -580,9 +590,9 @@ Partial Public Class FormNaname
             Ssr.Close()
 
             If English Then
-                MsgBox(i & " lines are read.")
+                MsgBox((i - i0) & " lines are read.")
             Else
-                MsgBox(i & " 件読み込みました。")
+                MsgBox((i - i0) & " 件読み込みました。")
             End If
 
         Catch ex As Exception
