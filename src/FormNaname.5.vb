@@ -31,6 +31,7 @@ Partial Public Class FormNaname
         FormTm.LblFile.Text = txtFile.Text
 
         FormTm.ShowDialog()
+        FormTm.Dispose()
     End Sub
     ''' <summary>
     ''' Same steps as the roughing button, but for the finishing NC file.
@@ -60,12 +61,13 @@ Partial Public Class FormNaname
         FormTm.LblFile.Text = txtFile2.Text
 
         FormTm.ShowDialog()
+        FormTm.Dispose()
     End Sub
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
         Try
             SaveFileDialog1.FileName = "NanameData"
             If SaveFileDialog1.ShowDialog() = DialogResult.Cancel Then Exit Sub
-            Dim sw As New IO.StreamWriter(SaveFileDialog1.FileName)
+            Using sw As New IO.StreamWriter(SaveFileDialog1.FileName)
             Dim i As Integer
 
             Num2 = DataGridView1.RowCount
@@ -88,7 +90,7 @@ Partial Public Class FormNaname
                 ' Each row becomes one line of ten space-separated values, in grid column order.
                 sw.WriteLine(AngV & " " & Xv & " " & Yv & " " & Zv & " " & W1v & " " & W2v & " " & W3v & " " & APv & " " & L1v & " " & L2v)
             Next
-            sw.Close()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
