@@ -19,6 +19,7 @@ Partial Public Class FormNanameC
       Return False
     End If
 
+    Try
     'Tool Step
     CutterD = txtDia.Text
     If CutterD <= 0 Then
@@ -224,6 +225,14 @@ Partial Public Class FormNanameC
     End If
 
     Return True
+    Catch ex As InvalidCastException
+      If English Then
+        MsgBox("There is data that is not a number.", MsgBoxStyle.OkOnly, "Error!")
+      Else
+        MsgBox("数値以外のデータがあります。", MsgBoxStyle.OkOnly, "エラー！")
+      End If
+      Return False
+    End Try
 
   End Function
 
