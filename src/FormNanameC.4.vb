@@ -57,7 +57,7 @@ Partial Public Class FormNanameC
 
             ' One grid row per line, as ten values separated by single spaces. Load splits on a
             ' single space, so this separator must not change.
-            Dim ss2 As System.IO.StreamWriter = New System.IO.StreamWriter(Curdr & "\NanameDataC.ini")
+            Using ss2 As System.IO.StreamWriter = New System.IO.StreamWriter(Curdr & "\NanameDataC.ini")
             Dim i As Integer
             Num2 = DataGridView1.RowCount
             For i = 0 To Num2 - 1
@@ -81,6 +81,7 @@ Partial Public Class FormNanameC
                 ss2.WriteLine(AngV & " " & Xv & " " & Yv & " " & Zv & " " & W1v & " " & W2v & " " & W3v & " " & APv & " " & L1v & " " & L2v)
             Next i
             ss2.Close()
+            End Using
         Catch ex As Exception
             ' The error is only reported. e.Cancel is never set, so the form still closes and any
             ' unsaved rows are lost.
@@ -147,7 +148,7 @@ Partial Public Class FormNanameC
                 ss.Close()
             End If
             If System.IO.File.Exists(Curdr & "\NanameDataC.ini") = True Then
-                Dim ss2 As System.IO.StreamReader = New System.IO.StreamReader(Curdr & "\NanameDataC.ini")
+                Using ss2 As System.IO.StreamReader = New System.IO.StreamReader(Curdr & "\NanameDataC.ini")
                 cnt = 0
                 Do
                     astr = ss2.ReadLine
@@ -172,6 +173,7 @@ Partial Public Class FormNanameC
                     cnt = cnt + 1
                 Loop
                 ss2.Close()
+                End Using
             End If
 
             ' The captions are replaced only for English; otherwise the designer texts stay.
@@ -276,6 +278,7 @@ Partial Public Class FormNanameC
                 Exit Sub
             End If
             ss.ShowDialog()
+            ss.Dispose()
         End If
     End Sub
 
@@ -304,6 +307,7 @@ Partial Public Class FormNanameC
                 Exit Sub
             End If
             ss.ShowDialog()
+            ss.Dispose()
         End If
     End Sub
     Private Sub BtnDisp3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp3.Click
@@ -331,6 +335,7 @@ Partial Public Class FormNanameC
                 Exit Sub
             End If
             ss.ShowDialog()
+            ss.Dispose()
         End If
     End Sub
 
@@ -359,6 +364,7 @@ Partial Public Class FormNanameC
                 Exit Sub
             End If
             ss.ShowDialog()
+            ss.Dispose()
         End If
     End Sub
 
@@ -405,6 +411,7 @@ Partial Public Class FormNanameC
         End If
         ' An empty box leaves its column as it is. A filled box is converted to Double once and
         ' written to rows 0 to Num - 1.
+        Try
         If txtZ.Text <> "" Then
             s1 = txtZ.Text
             For i = 0 To Num - 1
@@ -447,6 +454,9 @@ Partial Public Class FormNanameC
                 DataGridView1.Item(9, i).Value = s1
             Next i
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
 
     End Sub
@@ -459,7 +469,7 @@ Partial Public Class FormNanameC
         Dim astr As String
         Dim A(10) As Double
         Dim Unit As Double
-        Dim cnt, cmd As Integer
+        Dim cnt, cnt0, cmd As Integer
         Try
             If rbnUnit1.Checked = True Then
                 DataUnit = 1
@@ -500,6 +510,7 @@ Partial Public Class FormNanameC
             ' Rows.Add appends a row, so the row being filled is always the one above the newest
             ' row.
             cnt = DataGridView1.RowCount - 1
+            cnt0 = cnt
             Do
                 astr = Ssr.ReadLine
                 If astr Is Nothing Then
@@ -545,9 +556,9 @@ Partial Public Class FormNanameC
             Loop While astr IsNot Nothing
             Ssr.Close()
             If English = True Then
-                MsgBox(cnt & " lines are read.")
+                MsgBox((cnt - cnt0) & " lines are read.")
             Else
-                MsgBox(cnt & " 件読み込みました。")
+                MsgBox((cnt - cnt0) & " 件読み込みました。")
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
