@@ -33,6 +33,7 @@ Partial Public Class FormNanameC
 
         ff.LblFile.Text = txtFile.Text
         ff.ShowDialog()
+        ff.Dispose()
 
     End Sub
 
@@ -66,6 +67,7 @@ Partial Public Class FormNanameC
 
         ff.LblFile.Text = txtFile2.Text
         ff.ShowDialog()
+        ff.Dispose()
     End Sub
 
     '計算
@@ -79,7 +81,7 @@ Partial Public Class FormNanameC
             End If
 
             ' An existing file with the chosen name is overwritten.
-            Dim fp As New System.IO.StreamWriter(SaveFileDialog1.FileName)
+            Using fp As New System.IO.StreamWriter(SaveFileDialog1.FileName)
 
             Dim i As Integer
 
@@ -114,6 +116,7 @@ Partial Public Class FormNanameC
             Next
 
             fp.Close()
+            End Using
 
         Catch ex As Exception
             MsgBox(ex.Message)
