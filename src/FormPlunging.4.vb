@@ -72,7 +72,7 @@ Partial Public Class FormPlunging
 
 
             'データ１
-            Dim swfile As New System.IO.StreamWriter(Curdr & "\" & "PlungingData.ini")
+            Using swfile As New System.IO.StreamWriter(Curdr & "\" & "PlungingData.ini")
             ' Only rows before the first one whose X, Y, Z and W are all zero are saved; that row
             ' and every row after it are dropped from PlungingData.ini.
             Num2 = DataGridView1.RowCount
@@ -95,6 +95,7 @@ Partial Public Class FormPlunging
                 swfile.WriteLine(strData)
             Next
             swfile.Close()
+            End Using
 
         Catch ex As System.Exception
             If English Then
@@ -162,7 +163,7 @@ Partial Public Class FormPlunging
 
 
             If System.IO.File.Exists(Curdr & "\" & "PlungingData.ini") = True Then
-                Dim rfile As New System.IO.StreamReader(Curdr & "\" & "PlungingData.ini")
+                Using rfile As New System.IO.StreamReader(Curdr & "\" & "PlungingData.ini")
                 Dim str As String
                 Dim data() As String
                 Dim rno As Integer
@@ -186,6 +187,7 @@ Partial Public Class FormPlunging
                     rno = rno + 1
                 Loop
                 rfile.Close()
+                End Using
             End If
 
 
@@ -300,6 +302,7 @@ Partial Public Class FormPlunging
         End If
 
         fs1.ShowDialog()
+        fs1.Dispose()
 
     End Sub
 
@@ -331,6 +334,7 @@ Partial Public Class FormPlunging
         End If
 
         fs1.ShowDialog()
+        fs1.Dispose()
 
     End Sub
 
@@ -362,6 +366,7 @@ Partial Public Class FormPlunging
         End If
 
         fs1.ShowDialog()
+        fs1.Dispose()
 
     End Sub
 
@@ -393,6 +398,7 @@ Partial Public Class FormPlunging
         End If
 
         fs1.ShowDialog()
+        fs1.Dispose()
 
     End Sub
 
@@ -432,8 +438,9 @@ Partial Public Class FormPlunging
             End If
         End If
 
-        ' A blank box leaves its column unchanged. A non-blank box must parse as a number, because
-        ' CDbl throws otherwise.
+        ' A blank box leaves its column unchanged. A non-blank box must parse as a number; CDbl
+        ' throws otherwise, and the Catch shows its message.
+        Try
         If txtZ.Text <> "" Then
             v = CDbl(txtZ.Text)
             For i = 0 To Num - 1
@@ -461,6 +468,9 @@ Partial Public Class FormPlunging
                 DataGridView1(6, i).Value = v
             Next
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
     End Sub
 
@@ -469,7 +479,7 @@ Partial Public Class FormPlunging
         Dim filename, str As String
         Dim Backdt(7) As Double
         Dim tani As Double
-        Dim i As Integer
+        Dim i, i0 As Integer
         Dim isstat As Integer
         Try
 
@@ -502,9 +512,10 @@ Partial Public Class FormPlunging
 
             Ssr = New StreamReader(filename)
             ' Rows.Add is expected to put each new row at index i, so i starts one below RowCount.
-            ' i counts every filled row, including rows already in the grid, and that total is the
-            ' one shown in the message below.
+            ' i counts every filled row, including rows already in the grid; the message below
+            ' shows only the rows added, i - i0.
             i = DataGridView1.RowCount - 1
+            i0 = i
             Do
                 str = Ssr.ReadLine()
                 If str Is Nothing Then Exit Do
@@ -552,9 +563,9 @@ Partial Public Class FormPlunging
             Loop While str IsNot Nothing
             Ssr.Close()   'close file
             If English Then
-                MsgBox(CStr(i) & " lines are read.")
+                MsgBox(CStr(i - i0) & " lines are read.")
             Else
-                MsgBox(CStr(i) & " 件読み込みました。")
+                MsgBox(CStr(i - i0) & " 件読み込みました。")
             End If
         Catch ex As System.Exception
             MsgBox(ex.Message)
