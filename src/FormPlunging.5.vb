@@ -54,6 +54,7 @@ Partial Public Class FormPlunging
 
             FrmTime.LblFile.Text = txtFile.Text
             FrmTime.ShowDialog()
+            FrmTime.Dispose()
         End If
     End Sub
 
@@ -87,11 +88,12 @@ Partial Public Class FormPlunging
 
             FrmTime.LblFile.Text = txtFile2.Text
             FrmTime.ShowDialog()
+            FrmTime.Dispose()
         End If
     End Sub
 
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
-        Dim sw As IO.StreamWriter
+        Dim sw As IO.StreamWriter = Nothing
         Dim MyOutLine As String
         Try
             SaveFileDialog1.FileName = "PlungingData"
@@ -128,6 +130,8 @@ Partial Public Class FormPlunging
             sw.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If sw IsNot Nothing Then sw.Close()
         End Try
 
     End Sub
