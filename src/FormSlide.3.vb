@@ -33,8 +33,9 @@ Partial Public Class FormSlide
             Return False
         End If
 
-        ' The blank check above does not catch non-numeric text; CDbl raises an exception for it
-        ' instead of returning False. A diameter of 10 gives CutR 5.
+        ' The blank check above does not catch non-numeric text; CDbl raises an exception for it,
+        ' which the Catch below turns into a message and False. A diameter of 10 gives CutR 5.
+        Try
         CutterD = CDbl(txtDia.Text)
         If CutterD <= 0 Then
             If English Then
@@ -248,9 +249,9 @@ Partial Public Class FormSlide
         Dim Errz As Integer = 0
         Dim i As Integer
 
-        ' All eight slots are compared here, including those whose Sstat is 0 in this call.
+        ' Only the slots whose Sstat is 1 in this call are compared here.
         For i = 1 To 8
-            If Sz(i) > CheckHeight Then
+            If Sstat(i) = 1 And Sz(i) > CheckHeight Then
                 Errz = 1
             End If
         Next
@@ -263,6 +264,15 @@ Partial Public Class FormSlide
             End If
             Return False
         End If
+
+        Catch ex As InvalidCastException
+            If English Then
+                MsgBox("There is data that is not a number.", 0, "Error!")
+            Else
+                MsgBox("数値以外のデータがあります。", 0, "エラー！")
+            End If
+            Return False
+        End Try
 
         Return True
     End Function
