@@ -10,6 +10,7 @@ Partial Public Class FormSlide
     Private Sub btnExe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExe.Click
         Dim Cnt1, Cnt2 As Integer
         Dim i As Double
+        Dim CL As StreamWriter = Nothing, CL2 As StreamWriter = Nothing, CL3 As StreamWriter = Nothing
         Try
             ' Nothing is written, and no prompt appears, when analysis returns False.
             If analysis() = False Then
@@ -32,9 +33,9 @@ Partial Public Class FormSlide
 
             ' CL is the finish program, CL2 the check and CL3 the roughing, matching FilePath,
             ' FilePath2 and FilePath3. A file that already exists is overwritten.
-            Dim CL As New StreamWriter(FilePath)
-            Dim CL2 As New StreamWriter(FilePath2)
-            Dim CL3 As New StreamWriter(FilePath3)
+            CL = New StreamWriter(FilePath)
+            CL2 = New StreamWriter(FilePath2)
+            CL3 = New StreamWriter(FilePath3)
             CL.WriteLine("%")
             CL.WriteLine("(SLIDE OUTSIDE FINISH)")
             CL.WriteLine("(TOOL " & Format(CutterD, "0.00") & " PAI  D" & Format(DNo, "0") & "  Rapid Move Z Height " & Format(RapidZ, "0.00") & ")")
@@ -235,6 +236,9 @@ Partial Public Class FormSlide
             End If
 
         Catch ex As Exception
+            If CL IsNot Nothing Then CL.Close()
+            If CL2 IsNot Nothing Then CL2.Close()
+            If CL3 IsNot Nothing Then CL3.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -336,7 +340,7 @@ Partial Public Class FormSlide
             If File.Exists(Curdr + "\" & "Slide.ini") Then
                 ' This reads in the same order FormClosing writes, so a line added or moved in one
                 ' must be matched in the other.
-                Dim SL As New StreamReader(Curdr + "\" & "Slide.ini")
+                Using SL As New StreamReader(Curdr + "\" & "Slide.ini")
 
                 txtDia.Text = SL.ReadLine
                 txtFeed.Text = SL.ReadLine
@@ -402,7 +406,15 @@ Partial Public Class FormSlide
                 TextS8L.Text = SL.ReadLine
                 TextS8A.Text = SL.ReadLine
                 SL.Close()
-
+                End Using
+            End If
+        Catch ex As Exception
+            If English = True Then
+                MsgBox(Curdr & "\" & "Slide.ini can't read." & vbCrLf & ex.Message)
+            Else
+                MsgBox(Curdr & "\" & "Slide.iniファイルが読めません。" & vbCrLf & ex.Message)
+            End If
+        Finally
                 If English = True Then
                     Me.Text = "Slide  Outside"
                     Label1.Text = "Slide (Outside)"
@@ -454,13 +466,6 @@ Partial Public Class FormSlide
                     BtnDisp3.Text = "ROUGH"
                     btnCancel.Text = "CANCEL"
                 End If
-            End If
-        Catch ex As Exception
-            If English = True Then
-                MsgBox(Curdr & "\" & "Slide.ini can't read." & vbCrLf & ex.Message)
-            Else
-                MsgBox(Curdr & "\" & "Slide.iniファイルが読めません。" & vbCrLf & ex.Message)
-            End If
         End Try
     End Sub
 
@@ -487,6 +492,7 @@ Partial Public Class FormSlide
             Exit Sub
         End If
         PltD.ShowDialog()
+        PltD.Dispose()
     End Sub
 
     Private Sub BtnDisp2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp2.Click
@@ -510,6 +516,7 @@ Partial Public Class FormSlide
             Exit Sub
         End If
         PltD.ShowDialog()
+        PltD.Dispose()
     End Sub
 
     Private Sub BtnDISP3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp3.Click
@@ -533,6 +540,7 @@ Partial Public Class FormSlide
             Exit Sub
         End If
         PltD.ShowDialog()
+        PltD.Dispose()
     End Sub
 
     ''' <summary>
@@ -591,7 +599,7 @@ Partial Public Class FormSlide
             Exit Sub
         End If
         ' Only negative lengths are refused, so zero is copied to all eight edges.
-        If txtLength.Text < 0 Then
+        If Val(txtLength.Text) < 0 Then
             If English = True Then
                 MsgBox("Length is minus Value.", , "Error!")
             Else
