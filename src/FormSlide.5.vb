@@ -65,8 +65,8 @@ Partial Public Class FormSlide
         ' The directory and file name are joined with one backslash, so txtDir is expected without
         ' a trailing separator.
         FilePath3 = txtDir.Text & "\" & txtFile3.Text
-        ' The double quotes keep a path containing spaces as one argument to the editor. Setting
-        ' FilePath3 here is what BtnTimeA_Click relies on.
+        ' The double quotes keep a path containing spaces as one argument to the editor.
+        ' analysis() builds FilePath3 the same way from the current boxes.
         Shell(UseEditor & " " & Chr(34) & FilePath3 & Chr(34) & " ", vbNormalFocus)
     End Sub
     '結果２．４　編集ボタン
@@ -105,10 +105,7 @@ Partial Public Class FormSlide
 
         ' A False result from analysis() ends the click without any message from this method.
         If Not analysis() Then Exit Sub
-        ' FilePath3 is set only by btnEditR_Click. Before that button is pressed it is Nothing,
-        ' File.Exists returns False and this message shows even when txtFile3 names a real file. A
-        ' later edit to txtDir or txtFile3 is not seen here until that Edit button is pressed
-        ' again.
+        ' analysis() has just built FilePath3 from the current txtDir and txtFile3.
         If Not File.Exists(FilePath3) Then
             If English Then
                 MessageBox.Show("There is no Roughing NC file.", "Confirmation")
@@ -133,10 +130,10 @@ Partial Public Class FormSlide
             Exit Sub
 
         End If
-        ' The label takes the current text of txtFile3, which can differ from the file actually
-        ' timed if the box changed after the Edit button was pressed.
+        ' The label takes the current text of txtFile3, the same name used for the file timed.
         f3.LblFile.Text = txtFile3.Text
         f3.ShowDialog()
+        f3.Dispose()
 
     End Sub
 
@@ -146,8 +143,7 @@ Partial Public Class FormSlide
 
         If Not analysis() Then Exit Sub
 
-        ' FilePath is set only by btnEditF_Click, so the same rule applies: press that Edit button
-        ' first, and again after changing txtDir or txtFile.
+        ' analysis() has just built FilePath from the current txtDir and txtFile.
         If Not File.Exists(FilePath) Then
             If English Then
                 MessageBox.Show("There is no Finish NC file.", "Confirmation")
@@ -169,10 +165,10 @@ Partial Public Class FormSlide
             Exit Sub
 
         End If
-        ' Same as above: the label shows txtFile, which can differ from the FilePath that was
-        ' timed.
+        ' Same as above: the label shows txtFile, the name of the file timed.
         f3.LblFile.Text = txtFile.Text
         f3.ShowDialog()
+        f3.Dispose()
 
     End Sub
 
