@@ -26,8 +26,9 @@ Partial Public Class FormSlideU
             Exit Function
         End If
 
-        ' Only emptiness is checked above, so text that CDbl or CInt cannot convert throws an
-        ' exception instead of returning False.
+        ' Only emptiness is checked above; text that CDbl or CInt cannot convert throws an
+        ' exception, which the Catch below turns into a message and False.
+        Try
         CutterD = CDbl(txtDia.Text)
         If CutterD <= 0 Then
             If English = True Then
@@ -203,12 +204,11 @@ Partial Public Class FormSlideU
             analysis = False
             Exit Function
         End If
-        ' All eight Sz entries are compared, whatever their Sstat. Values kept from an earlier
-        ' call for a slot now unused still count here. A cutting height equal to the check height
-        ' passes.
+        ' Only the Sz entries of used slots (Sstat = 1) are compared. A cutting height equal to
+        ' the check height passes.
         Dim SZChk As Integer = 0
         For SCntChk As Integer = 1 To 8
-            If Sz(SCntChk) > CheckHeight Then SZChk = 1
+            If Sstat(SCntChk) = 1 AndAlso Sz(SCntChk) > CheckHeight Then SZChk = 1
         Next
         If SZChk = 1 Then
             If English = True Then
@@ -219,6 +219,15 @@ Partial Public Class FormSlideU
             analysis = False
             Exit Function
         End If
+        Catch ex As InvalidCastException
+            If English = True Then
+                MsgBox("There is data that is not a number.", MsgBoxStyle.OkOnly, "Error!")
+            Else
+                MsgBox("数値以外のデータがあります。", MsgBoxStyle.OkOnly, "エラー！")
+            End If
+            analysis = False
+            Exit Function
+        End Try
         analysis = True
     End Function
 
