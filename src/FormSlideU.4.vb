@@ -4,6 +4,9 @@ Partial Public Class FormSlideU
     Inherits System.Windows.Forms.Form
 
     Private Sub btnExe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExe.Click
+        Dim strm As StreamWriter = Nothing
+        Dim strm3 As StreamWriter = Nothing
+        Dim strm2 As StreamWriter = Nothing
         Try
             ' Nothing is written unless analysis() returns True.
             If analysis() = False Then Exit Sub
@@ -25,9 +28,9 @@ Partial Public Class FormSlideU
             Dim Di2 As Double
             ' FilePath is the finish program, FilePath2 the check program and FilePath3 the
             ' roughing program; strm, strm2 and strm3 follow the same numbering.
-            Dim strm As New StreamWriter(FilePath)    'Ｎcファイル書き込み
-            Dim strm3 As New StreamWriter(FilePath3)    'Ｎcファイル書き込み
-            Dim strm2 As New StreamWriter(FilePath2)    'Ｎcファイル書き込み
+            strm = New StreamWriter(FilePath)    'Ｎcファイル書き込み
+            strm3 = New StreamWriter(FilePath3)    'Ｎcファイル書き込み
+            strm2 = New StreamWriter(FilePath2)    'Ｎcファイル書き込み
             strm.WriteLine("%")
             strm.WriteLine("(SLIDE INSIDE FINISH)")
             strm.WriteLine("(TOOL " & Format(CutterD, "0.00") & " PAI  D" & Format(DNo, "0") & "  Rapid Move Z Height " & Format(RapidZ, "0.00") & ")")
@@ -221,6 +224,10 @@ Partial Public Class FormSlideU
 
         Catch ex As System.Exception
             MsgBox(ex.Message)
+        Finally
+            If strm IsNot Nothing Then strm.Close()
+            If strm3 IsNot Nothing Then strm3.Close()
+            If strm2 IsNot Nothing Then strm2.Close()
         End Try
     End Sub
 
@@ -327,7 +334,7 @@ Partial Public Class FormSlideU
         Curdr = Application.StartupPath
         Try
             If File.Exists(Curdr & "\SlideU.ini") = True Then
-                Dim strm As New StreamReader(Curdr + "\SlideU.ini")
+                Using strm As New StreamReader(Curdr + "\SlideU.ini")
                 txtDia.Text = strm.ReadLine()
                 txtFeed.Text = strm.ReadLine()
                 txtDNo.Text = strm.ReadLine()
@@ -401,9 +408,17 @@ Partial Public Class FormSlideU
                 TextS8A.Text = strm.ReadLine()
 
                 strm.Close()
-
-                ' Labels switch to English only inside this branch, that is, only when the
-                ' settings file was found and read.
+                End Using
+            End If
+        Catch ex As System.Exception
+            If English = True Then
+                MsgBox(Curdr & "\SlideU.ini can't read." & vbCrLf & ex.Message)
+            Else
+                MsgBox(Curdr & "\SlideU.iniファイルが読めません。" & vbCrLf & ex.Message)
+            End If
+        Finally
+                ' Labels switch to English whether or not the settings file was found and
+                ' read.
                 If English = True Then   '英語の時は日本語から英語にする
                     Me.Text = "Slide  Inside"
                     Label1.Text = "Slide (Inside)"
@@ -452,14 +467,6 @@ Partial Public Class FormSlideU
                     BtnDisp3.Text = "ROUGH"
                     btnCancel.Text = "CANCEL"
                 End If
-            End If
-
-        Catch ex As System.Exception
-            If English = True Then
-                MsgBox(Curdr & "\SlideU.ini can't read." & vbCrLf & ex.Message)
-            Else
-                MsgBox(Curdr & "\SlideU.iniファイルが読めません。" & vbCrLf & ex.Message)
-            End If
         End Try
 
 
@@ -490,6 +497,7 @@ Partial Public Class FormSlideU
             Exit Sub
         End If
         form11.ShowDialog()
+        form11.Dispose()
     End Sub
 
     Private Sub BtnDisp2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp2.Click
@@ -513,6 +521,7 @@ Partial Public Class FormSlideU
             Exit Sub
         End If
         form11.ShowDialog()
+        form11.Dispose()
     End Sub
 
     Private Sub BtnDisp3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDisp3.Click
@@ -537,6 +546,7 @@ Partial Public Class FormSlideU
             Exit Sub
         End If
         form11.ShowDialog()
+        form11.Dispose()
     End Sub
 
     Private Sub btnDelXY_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelXY.Click
@@ -603,7 +613,7 @@ Partial Public Class FormSlideU
         End If
         ' The length must be non-blank and not negative; it is then copied as typed into all eight
         ' L fields.
-        If CDbl(txtLength.Text) < 0 Then
+        If Val(txtLength.Text) < 0 Then
             If English = True Then
                 MsgBox("Length is minus Value.", MsgBoxStyle.OkOnly, "Error!")
             Else
