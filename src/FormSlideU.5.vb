@@ -145,6 +145,7 @@ Partial Public Class FormSlideU
         Else
             FormNcTime.LblFile.Text = txtFile3.Text
             FormNcTime.ShowDialog()
+            FormNcTime.Dispose()
             Exit Sub
         End If
     End Sub
@@ -180,6 +181,7 @@ Partial Public Class FormSlideU
         Else
             FormNcTime.LblFile.Text = txtFile.Text
             FormNcTime.ShowDialog()
+            FormNcTime.Dispose()
             Exit Sub
         End If
     End Sub
