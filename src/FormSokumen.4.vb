@@ -25,6 +25,7 @@ Partial Public Class FormSokumen
 
         ' Each value is stored as soon as its own check passes, so on a False return the fields
         ' stored before the failing check keep their new values.
+        Try
         CutterD = CDbl(txtDia.Text)
         If CutterD <= 0 Then
             If English Then
@@ -116,6 +117,14 @@ Partial Public Class FormSokumen
             End If
             Return False
         End If
+        Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            If English Then
+                MsgBox("There is a value that is not a number or is too large.", MsgBoxStyle.OkOnly, "Error!")
+            Else
+                MsgBox("数値でないか、大きすぎる値が入っています。", MsgBoxStyle.OkOnly, "エラー！")
+            End If
+            Return False
+        End Try
 
         If RdoBtnYes.Checked = True Then
             G92 = 1
@@ -157,6 +166,7 @@ Partial Public Class FormSokumen
         Num2 = DataGridView1.RowCount
         For i As Integer = 0 To Num2 - 1
             strc1 = DataGridView1(0, i).Value
+            Try
             Xv = CDbl(DataGridView1(1, i).Value)
             Yv = CDbl(DataGridView1(2, i).Value)
             Zv = CDbl(DataGridView1(3, i).Value)
@@ -164,6 +174,14 @@ Partial Public Class FormSokumen
             APv = CDbl(DataGridView1(5, i).Value)
             L1v = CDbl(DataGridView1(6, i).Value)
             L2v = CDbl(DataGridView1(7, i).Value)
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                If English Then
+                    MessageBox.Show(CStr(i + 1) & "Line" & "  There is a value that is not a number or is too large.", "Error!")
+                Else
+                    MessageBox.Show(CStr(i + 1) & "行" & "　 数値でないか、大きすぎる値が入っています。", "エラー！")
+                End If
+                Return False
+            End Try
             ' A row whose X, Y, Z, width and approach are all zero ends the table, so rows after
             ' it are never read. An empty cell converts to 0, so a blank row also stops the scan.
             ' The two lengths are not part of this test.
