@@ -8,6 +8,7 @@ Partial Public Class FormSokumen
         Dim XP(4), YP(4) As Double
         Dim RAD As Double
         Dim ZF As Double
+        Dim sw As StreamWriter = Nothing
 
         Try
             ' Nothing is written unless analysis(1) returns True.
@@ -25,7 +26,6 @@ Partial Public Class FormSokumen
             End If
 
             '荒
-            Dim sw As StreamWriter
             ' Files are written in the order roughing, roughing check, finishing, finishing check.
             ' An exception partway through shows its message and ends the run, and any files
             ' already finished stay as written.
@@ -489,6 +489,12 @@ Partial Public Class FormSokumen
             End If
 
         Catch ex As Exception
+            If sw IsNot Nothing Then
+                Try
+                    sw.Close()
+                Catch
+                End Try
+            End If
             MsgBox(ex.Message)
         End Try
     End Sub
