@@ -71,8 +71,7 @@ Partial Public Class FormSokumen
             DD.Close()
 
             'データテーブルを記録
-            Dim DT As System.IO.StreamWriter
-            DT = New System.IO.StreamWriter(Curdr & "\SokumenData.ini")
+            Using DT As New System.IO.StreamWriter(Curdr & "\SokumenData.ini")
 
             Dim I As Integer
 
@@ -80,6 +79,7 @@ Partial Public Class FormSokumen
 
             For I = 0 To Num2 - 1
                 strc1 = DataGridView1.Item(0, I).Value
+                If strc1 Is Nothing Then strc1 = "0"
                 Xv = DataGridView1.Item(1, I).Value
                 Yv = DataGridView1.Item(2, I).Value
                 Zv = DataGridView1.Item(3, I).Value
@@ -103,6 +103,7 @@ Partial Public Class FormSokumen
             Next I
 
             DT.Close()
+            End Using
 
         Catch ex As Exception
             If English Then
@@ -182,8 +183,7 @@ Partial Public Class FormSokumen
             If System.IO.File.Exists(Curdr & "\SokumenData.ini") Then
 
                 'データテーブル
-                Dim SR2 As StreamReader
-                SR2 = New StreamReader(Curdr & "\SokumenData.ini")
+                Using SR2 As New StreamReader(Curdr & "\SokumenData.ini")
 
                 Dim strData As String
                 Dim words() As String
@@ -212,6 +212,7 @@ Partial Public Class FormSokumen
                 Loop
 
                 SR2.Close()
+                End Using
 
             End If
 
@@ -326,6 +327,7 @@ Partial Public Class FormSokumen
 
             End If
             f.ShowDialog()
+            f.Dispose()
         End If
     End Sub
 
@@ -359,6 +361,7 @@ Partial Public Class FormSokumen
                 Return
             End If
             f2.ShowDialog()
+            f2.Dispose()
         End If
     End Sub
 
@@ -389,6 +392,7 @@ Partial Public Class FormSokumen
 
             End If
             f.ShowDialog()
+            f.Dispose()
         End If
     End Sub
 
@@ -419,6 +423,7 @@ Partial Public Class FormSokumen
                 Return
             End If
             f2.ShowDialog()
+            f2.Dispose()
         End If
     End Sub
 
@@ -512,6 +517,7 @@ Partial Public Class FormSokumen
         Dim X2 As Double
 
         Dim Nrow As Integer
+        Dim Nstart As Integer
         Dim istat1 As Integer
 
         Try
@@ -551,6 +557,7 @@ Partial Public Class FormSokumen
                     ' New rows are written from index RowCount - 1, so each Rows.Add below must
                     ' create the row at Nrow.
                     Nrow = DataGridView1.RowCount - 1
+                    Nstart = Nrow
                     Do
                         strData = Ssr.ReadLine
                         If strData Is Nothing Then Exit Do
@@ -607,9 +614,9 @@ Partial Public Class FormSokumen
                     Ssr.Close()
 
                     If English Then
-                        MsgBox(Nrow & " lines are read.")
+                        MsgBox((Nrow - Nstart) & " lines are read.")
                     Else
-                        MsgBox(Nrow & " 件読み込みました。")
+                        MsgBox((Nrow - Nstart) & " 件読み込みました。")
                     End If
 
             End Select
@@ -666,9 +673,8 @@ Partial Public Class FormSokumen
         Jmoji = 0
         bGet = True
 
-        ' A line that opens with "(" returns False with nothing stored. An empty line throws here,
-        ' and the caller's handler reports it.
-        If StrLine.Substring(pos, 1) = "(" Then GoTo dataerr
+        ' An empty line, or one that opens with "(", returns False with nothing stored.
+        If StrLine = "" OrElse StrLine.Substring(pos, 1) = "(" Then GoTo dataerr
 
         '変数初期化
         For ii = 1 To Nb
