@@ -60,6 +60,7 @@ Partial Public Class FormSokumen
 
         f.LblFile.Text = txtFile.Text
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub BtnTimeS_Click(sender As Object, e As EventArgs) Handles BtnTimeS.Click
@@ -88,12 +89,13 @@ Partial Public Class FormSokumen
 
         f.LblFile.Text = txtFile2.Text
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub btnWrite_Click(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) Handles btnWrite.Click
+        Dim st As System.IO.StreamWriter = Nothing
         Try
-            Dim st As System.IO.StreamWriter
             Dim i As Integer
 
             SaveFileDialog1.FileName = "SokumenData"
@@ -131,6 +133,8 @@ Partial Public Class FormSokumen
             st.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If st IsNot Nothing Then st.Close()
         End Try
     End Sub
 
