@@ -21,6 +21,7 @@ Partial Public Class FormSokumenC
             Return False
         End If
 
+        Try
         '直径
         CutterD = CDbl(txtDia.Text)
         If CutterD <= 0 Then
@@ -193,7 +194,7 @@ Partial Public Class FormSokumenC
             If Xv = 0 And Yv = 0 And Zv = 0 And Wv = 0 And APv = 0 Then Exit For
 
             ' Only the first character counts, so "right" is read as R.
-            ch1 = CChar(strc1.ToUpper)
+            ch1 = CChar(If(strc1, "").ToUpper)
             If ch1 <> "L" And ch1 <> "R" And ch1 <> "T" And ch1 <> "B" Then
                 If English = True Then
                     MessageBox.Show("Direction is not L(Left),R(Right),T(Top),B(Bottom).", "Error!")
@@ -247,6 +248,14 @@ Partial Public Class FormSokumenC
             End If
             Return True
         End If
+        Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            If English = True Then
+                MsgBox("There is a value that is not a number or is too large.", , "Error!")
+            Else
+                MsgBox("数値でないか、大きすぎる値が入っています。", , "エラー！")
+            End If
+            Return False
+        End Try
 
     End Function
 
