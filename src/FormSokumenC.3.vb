@@ -13,6 +13,7 @@ Partial Public Class FormSokumenC
         ' Index 0 is unused. Indexes 1 to 4 hold the start, entry, wall-end and exit points of one
         ' pocket's path.
         Dim X(4), Y(4) As Double
+        Dim SW As StreamWriter = Nothing
 
         Try
             ' When analysis(1) returns False, nothing is written and the method ends here.
@@ -31,7 +32,6 @@ Partial Public Class FormSokumenC
 
             'ゲンコー
             ' TEXTファイルに書き込む
-            Dim SW As StreamWriter
             ' The StreamWriter truncates an existing file, which is why the overwrite prompt must
             ' come first.
             SW = New StreamWriter(FilePath)
@@ -501,6 +501,10 @@ Partial Public Class FormSokumenC
         Catch ex As System.Exception
             ' Any exception ends generation and shows its message. Files that were already closed
             ' stay as written.
+            Try
+                If SW IsNot Nothing Then SW.Close()
+            Catch
+            End Try
             MsgBox(ex.Message)
         End Try
     End Sub
