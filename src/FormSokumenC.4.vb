@@ -76,11 +76,12 @@ Partial Public Class FormSokumenC
 			
 			
 			'データファイル
-			Dim sw2 As New IO.StreamWriter(Curdr & "\SokumenDataC.ini")
+			Using sw2 As New IO.StreamWriter(Curdr & "\SokumenDataC.ini")
 			
 			Num2 = DataGridView1.RowCount
 			For i = 0 To Num2 - 1
 				strc1 = CStr(DataGridView1(0, i).Value)
+				If strc1 Is Nothing Then strc1 = "0"
 				Xv = CDbl(DataGridView1(1, i).Value)
 				Yv = CDbl(DataGridView1(2, i).Value)
 				Zv = CDbl(DataGridView1(3, i).Value)
@@ -109,6 +110,7 @@ Partial Public Class FormSokumenC
 				
 			Next 
 			sw2.Close()
+			End Using
 			
 			
 		Catch ex As Exception
@@ -200,6 +202,7 @@ Partial Public Class FormSokumenC
 			If IO.File.Exists(Curdr & "\SokumenDataC.ini") = True Then
                 Dim sr As IO.StreamReader
                 sr = IO.File.OpenText(Curdr & "\SokumenDataC.ini")
+                Using sr
                 ' Rows are appended from index 0, so the grid is expected to be empty when the
                 ' form loads.
                 i = 0
@@ -222,6 +225,7 @@ Partial Public Class FormSokumenC
                     i = i + 1
                 Loop
 				sr.Close()
+                End Using
 			End If
 			
 			
@@ -346,6 +350,7 @@ Partial Public Class FormSokumenC
 
             'フォームの表示
             fg.ShowDialog()
+            fg.Dispose()
         End If
 
     End Sub
@@ -386,6 +391,7 @@ Partial Public Class FormSokumenC
 
             'フォームの表示
             fg.ShowDialog()
+            fg.Dispose()
         End If
     End Sub
 
@@ -427,6 +433,7 @@ Partial Public Class FormSokumenC
 
             'フォームの表示
             fg.ShowDialog()
+            fg.Dispose()
         End If
     End Sub
 
@@ -466,6 +473,7 @@ Partial Public Class FormSokumenC
 
             'フォームの表示
             fg.ShowDialog()
+            fg.Dispose()
         End If
     End Sub
 
@@ -550,7 +558,7 @@ Partial Public Class FormSokumenC
         Dim strLine As String
         Dim outGet(7) As Double
         Dim xyzMag As Double
-        Dim rowNum As Integer
+        Dim rowNum, startRow As Integer
         Dim MaruFlag As Integer
 
         Try
@@ -592,6 +600,7 @@ Partial Public Class FormSokumenC
             ' the index the first appended row gets. Read points follow whatever is already in the
             ' grid.
             rowNum = DataGridView1.RowCount - 1
+            startRow = rowNum
             Do
                 strLine = Ssr.ReadLine()
                 If strLine Is Nothing Then Exit Do
@@ -641,11 +650,9 @@ Partial Public Class FormSokumenC
 
             Ssr.Close()
             If English = True Then
-                ' rowNum started from the existing row count, so this figure includes rows that
-                ' were in the grid before the read.
-                MsgBox(CStr(rowNum) & " lines are read.")
+                MsgBox(CStr(rowNum - startRow) & " lines are read.")
             Else
-                MsgBox(CStr(rowNum) & " 件読み込みました。")
+                MsgBox(CStr(rowNum - startRow) & " 件読み込みました。")
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -677,9 +684,9 @@ Partial Public Class FormSokumenC
         strNo = 0
         strNo2 = 0
         cnt = 0
-        ' A line starting with "(" is skipped and returns False. An empty line throws here, so
-        ' callers pass non-empty text.
-        If StrLine.Substring(strNo, 1) <> "(" Then
+        ' A line starting with "(" is skipped and returns False. An empty line also returns
+        ' False.
+        If StrLine.Length > 0 AndAlso StrLine.Substring(strNo, 1) <> "(" Then
             ' Only Out(1) to Out(Nb) are reset. Out needs at least Nb + 1 elements, and Out(0) is
             ' left as it was.
             For i = 1 To Nb
