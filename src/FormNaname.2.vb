@@ -18,6 +18,7 @@ Partial Public Class FormNaname
             End If
             Return False
         End If
+        Try
         ' Get Roughing Data
         CutterD = txtDia.Text
         If CutterD <= 0 Then
@@ -199,6 +200,14 @@ Partial Public Class FormNaname
             End If
         End If
         Return True
+        Catch ex As InvalidCastException
+            If English Then
+                MsgBox("There is data that is not a number.", , "Error!")
+            Else
+                MsgBox("数値以外のデータがあります。", , "エラー！")
+            End If
+            Return False
+        End Try
     End Function
 #End Region
 End Class
