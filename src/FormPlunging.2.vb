@@ -26,6 +26,7 @@ Partial Public Class FormPlunging
         '--------------------------
         '数値変換
         '---------------------------
+        Try
         CutterD = txtDia.Text
         If CutterD <= 0 Then
             If Slide.CommonModule.English = True Then
@@ -266,6 +267,14 @@ Partial Public Class FormPlunging
 
             Return True
         End If
+        Catch ex As InvalidCastException
+            If Slide.CommonModule.English = True Then
+                MsgBox("There is data that is not a number.", , "Error!")
+            Else
+                MsgBox("数値以外のデータがあります。", , "エラー！")
+            End If
+            Return False
+        End Try
 
     End Function
 
