@@ -56,6 +56,7 @@ Partial Public Class FormSokumenC
 
         f.LblFile.Text = txtFile.Text
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub BtnTimeS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnTimeS.Click
@@ -84,6 +85,7 @@ Partial Public Class FormSokumenC
 
         f.LblFile.Text = txtFile2.Text
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     ''' <summary>
@@ -92,8 +94,8 @@ Partial Public Class FormSokumenC
     ''' and AP are all zero.
     ''' </summary>
     Private Sub btnWrite_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnWrite.Click
+        Dim st As IO.StreamWriter = Nothing
         Try
-            Dim st As IO.StreamWriter
             Dim i As Integer
 
             SaveFileDialog1.FileName = "SokumenData"
@@ -123,6 +125,8 @@ Partial Public Class FormSokumenC
             st.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If st IsNot Nothing Then st.Close()
         End Try
     End Sub
 
