@@ -321,6 +321,19 @@ M01")
     End Sub
 
     <Fact>
+    Public Sub TextThatIsNotANumberGivesMessage()
+        ' The drawing button runs the check outside any Try.
+        For Each f As Form In {Open(Of FormSokumenC)("txtFeed=99999999999"), Open(Of FormNanameC)("txtDia=abc"), Open(Of FormHeelC)("txtDia=abc"),
+                               Open(Of FormLGuideC)("txtPitch=abc"), Open(Of FormPlunging)("txtPitch2=3 txtDia=abc")}
+            Using boxes As New MessageBoxWatch
+                CType(Box(f, "BtnDisp"), Button).PerformClick()
+                Assert.Equal({If(TypeOf f Is FormSokumenC, "There is a value that is not a number or is too large.", "There is data that is not a number.")}, boxes.Texts)
+            End Using
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub HeelCKeepsSettingsInIniFiles()
         Using f = Open(Of FormHeelC)("txtZFchange2=3 RdoBtnYes rbnUnit1000 rbnNC", "l 100 50 0 40 30 5 5", "B 0 0 10 30 20 3 1")
             f.Close()

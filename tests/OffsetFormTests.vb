@@ -43,6 +43,18 @@ Public Class OffsetFormTests
     End Sub
 
     <Fact>
+    Public Sub TextThatIsNotANumberGivesMessage()
+        ' The drawing button runs the check outside any Try.
+        For Each f As Form In {Tool(New FormSokumen, "txtDia=abc"), Tool(New FormHeel, "txtDia=abc"), Tool(New FormLGuide, "txtPitch=abc"), Tool(New FormNaname, "txtDia=abc")}
+            Using boxes As New MessageBoxWatch
+                CType(Box(f, "BtnDisp"), Button).PerformClick()
+                Assert.Equal({If(TypeOf f Is FormSokumen, "There is a value that is not a number or is too large.", "There is data that is not a number.")}, boxes.Texts)
+            End Using
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub HeelStartWritesFourPrograms()
         Dim p = StartWrites(Of FormHeel)("L 100 50 0 40 30 5 5", "B 0 0 0 30 20 4 3")
         Has(p(0), "(HEEL GUIDE ROUGHING -OFFSET)", "(TOOL 10.00 PAI  D11  Z DOWN 2.00)", "(RAPID MOVE Z HEIGHT 50.00  APPROACH 20.00  G01 MODE 2.00 UP)")

@@ -48,6 +48,37 @@ Public Class ReaderTests
     End Sub
 
     <Fact>
+    Public Sub ReadCountsOnlyTheNewRowsAndSkipsBlankLines()
+        File.WriteAllLines(Tmp & ".dat", {"L 10 20 0 5 2 1 1", "", "R 1 2 0 5 2 1 1"})
+        Using f As New FormSokumenC, boxes As New MessageBoxWatch
+            f.Show()
+            f.DataGridView1.Rows.Add("T", 1, 1, 0, 5, 2, 1, 1)
+            f.rbnUnit1.Checked = True
+            f.rbnNoNC.Checked = True
+            WithFile(f.OpenFileDialog1, Sub() f.btnRead.PerformClick(), Tmp & ".dat")
+            Assert.Equal({"2 件読み込みました。"}, boxes.Texts)
+            Assert.Equal("R", CStr(f.DataGridView1(0, 2).Value))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingKeepsEveryRowOfTheTable()
+        ' A row read from an NC file has no direction; before the mend its save on closing emptied the file.
+        Using f As New FormSokumen, boxes As New MessageBoxWatch
+            f.Show()
+            f.DataGridView1.Rows.Clear()
+            f.DataGridView1.Rows.Add("L", 100, 50, 0, 30, 3, 5, 5)
+            f.DataGridView1.Rows.Add(Nothing, 100, -20, 5)
+            f.DataGridView1.Rows.Add("t", 1, 2, -1, 20, 2, 3, 4)
+            f.Close()
+            Assert.Empty(boxes.Texts)
+        End Using
+        Dim rows = File.ReadAllLines(Path.Combine(Dir, "SokumenData.ini"))
+        Assert.Equal({3, "L 100 50 0 30 3 5 5", "T 1 2 -1 20 2 3 4"}, {rows.Length, rows(0), rows(2)})
+    End Sub
+
+    <Fact>
     Public Sub InputSameInsertClear()
         Using f As New FormPlunging, boxes As New MessageBoxWatch
             f.Show()
