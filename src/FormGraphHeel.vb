@@ -91,7 +91,7 @@ Public Class FormGraphHeel
             End If
 
             ' The toolpath is drawn last, so it stays on top of the grid, axes and guides.
-            Call ncplot20()                                      'File20
+            Call ncplotFile10()                                      'File10
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -216,8 +216,8 @@ Public Class FormGraphHeel
         kBlush.Dispose()
     End Sub
 
-    'データ（20）の描画
-    Private Sub ncplot20()
+    'データ（File10）の描画
+    Private Sub ncplotFile10()
         Dim ss, n1 As String
         Dim nb, nl As Integer
         Dim cname As String

@@ -113,7 +113,7 @@ Public Class FormGraphLGuide
             If izukei = True Then
                 Call plotLGuide()
             End If
-            Call ncplot20()
+            Call ncplotFile10()
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -222,7 +222,7 @@ Public Class FormGraphLGuide
         Next
         myBrush.Dispose()
     End Sub
-    Private Sub ncplot20()
+    Private Sub ncplotFile10()
         Dim inline As String
         Dim ncod, j As Integer
         Dim cwork As String

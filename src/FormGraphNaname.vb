@@ -89,7 +89,7 @@ Size(0, 0))
             If izukei = True Then
                 plotNaname()
             End If
-            ncplot20()
+            ncplotFile10()
             
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -186,7 +186,7 @@ Size(0, 0))
         Next i
         myBrsh.Dispose()
     End Sub
-    Private Sub ncplot20()
+    Private Sub ncplotFile10()
         'NCデータファイルからのデータを描画する
         Dim i, ia As Integer
         Dim strLine, strSpl() As String

@@ -109,7 +109,7 @@ Public Class FormGraphSlide
                 zahyokei(nxtPen)
             End If
 
-            ncplot20()
+            ncplotFile10()
 
         Catch ex As Exception
 
@@ -180,7 +180,7 @@ Public Class FormGraphSlide
     End Sub
 
     'Group PLOT
-    Private Sub ncplot20()
+    Private Sub ncplotFile10()
 
         Dim ss As String, kind As Integer, k As Integer
         Dim ss1() As String, s As String, v(10) As Double, w(3) As Double

@@ -89,7 +89,7 @@ Public Class FormGraphSokumen
             If izukei = True Then
                 plotSokumen()
             End If
-            ncplot20()
+            ncplotFile10()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -152,7 +152,7 @@ Public Class FormGraphSokumen
         sb1.Dispose()
     End Sub
     '-------------------------------------------------------------------
-    Private Sub ncplot20()
+    Private Sub ncplotFile10()
         Dim txt As String
         Dim cd As Integer
         Dim cc As Integer
