@@ -33,11 +33,11 @@ Partial Public Class FormHeel
     ''      (e)            :イベント引数
     ''出力：なし
     ''------------------------------------------------------------------------------
-    Private Sub FormCirDown_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormHeel_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             'INIファイルの書き込み
             Dim i As Integer
-            ' The line order here must match the ReadLine order in FormCirDown_Load: fifteen text
+            ' The line order here must match the ReadLine order in FormHeel_Load: fifteen text
             ' boxes, then the G92, unit and NC flags, then the folder and the four file names.
             Dim Sw As New System.IO.StreamWriter(Curdr & "\Heel.ini")
             Sw.WriteLine(txtDia.Text)
@@ -123,7 +123,7 @@ Partial Public Class FormHeel
     ''      (e)            :イベント引数
     ''出力：なし
     ''------------------------------------------------------------------------------
-    Private Sub FormCirDown_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormHeel_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim item As String
         Dim i As Integer
         'カレントディレクトリの表示

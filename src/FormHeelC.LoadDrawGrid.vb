@@ -25,11 +25,11 @@ Partial Public Class FormHeelC
 
     End Sub
     '----------------------------------------------------------------------
-    Private Sub FormCirDown_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormHeelC_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Try
 
-            ' The line order written here must match the order FormCirDown_Load reads back: 15
+            ' The line order written here must match the order FormHeelC_Load reads back: 15
             ' text fields, then the G92 flag, the unit code and the NC flag, then the folder and
             ' four file names.
             Dim sw As StreamWriter = New StreamWriter(Curdr & "\HeelC.ini")
@@ -128,7 +128,7 @@ Partial Public Class FormHeelC
 
     End Sub
 
-    Private Sub FormCirDown_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormHeelC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Curdr must be set before either ini path is built. FormClosing writes to the same
         ' folder.

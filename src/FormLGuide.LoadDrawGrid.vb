@@ -33,11 +33,11 @@ Partial Public Class FormLGuide
 
 #Region "ファイル処理"
 
-    Private Sub FormCirDown_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormLGuide_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         '******************************************************************
         '*      処理    << データーファイルへの書き込み >>
         '*
-        '*      関数    FormCirDown_FormClosing()
+        '*      関数    FormLGuide_FormClosing()
         '******************************************************************
 
         Dim r As Integer
@@ -134,11 +134,11 @@ Partial Public Class FormLGuide
         End Try
     End Sub
 
-    Private Sub FormCirDown_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormLGuide_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '******************************************************************
         '*      処理    << データーファイルの読み込み >>
         '*
-        '*      関数    FormCirDown_Load()
+        '*      関数    FormLGuide_Load()
         '******************************************************************
         Dim strline As String
         Dim row As Integer

@@ -17,7 +17,7 @@ Partial Public Class FormLGuideC
         Me.Close()
     End Sub
 
-    Private Sub FormCirDown_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormLGuideC_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         '終了時の処理
 
@@ -105,7 +105,7 @@ Partial Public Class FormLGuideC
 
     End Sub
 
-    Private Sub FormCirDown_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormLGuideC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '起動時処理
 

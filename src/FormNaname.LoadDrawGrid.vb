@@ -9,10 +9,10 @@ Partial Public Class FormNaname
 #Region "Form Closing"
     ''' <summary>
     ''' Saves the tool settings to Naname.ini and the point table to NanameData.ini. The order of
-    ''' lines here must match the ReadLine order in FormCirDown_Load exactly: 14 text boxes, then
+    ''' lines here must match the ReadLine order in FormNaname_Load exactly: 14 text boxes, then
     ''' the G92, unit and NC flags, then the folder and the four file names.
     ''' </summary>
-    Private Sub FormCirDown_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormNaname_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim i As Integer
 
         Try
@@ -103,7 +103,7 @@ Partial Public Class FormNaname
 #End Region
 
 #Region "Load"
-    Private Sub FormCirDown_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormNaname_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim buffer As String
         Dim i As Integer
         Dim s() As String
@@ -117,7 +117,7 @@ Partial Public Class FormNaname
             'Diagonal  データ読み込み
             If System.IO.File.Exists(Curdr & "\Naname.ini") = True Then
 
-                ' This reads in the same order FormCirDown_FormClosing writes. Missing lines at
+                ' This reads in the same order FormNaname_FormClosing writes. Missing lines at
                 ' the end of the file come back as Nothing.
                 Dim sr As New System.IO.StreamReader(Curdr & "\Naname.ini")
                 txtDia.Text = sr.ReadLine

@@ -12,7 +12,7 @@ Partial Public Class FormNanameC
     ''' Saves the settings on every close, overwriting both files in the start folder. The line
     ''' order here must match the order in which Load reads them back.
     ''' </summary>
-    Private Sub FormCirDown_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormNanameC_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             Dim ss As System.IO.StreamWriter = New System.IO.StreamWriter(Curdr & "\NanameC.ini")
             ss.WriteLine(txtDia.Text)
@@ -93,7 +93,7 @@ Partial Public Class FormNanameC
         End Try
     End Sub
 
-    Private Sub FormCirDown_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormNanameC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set before the Try so the error message below can include the folder. FormClosing writes
         ' to the same folder.
         Curdr = Application.StartupPath

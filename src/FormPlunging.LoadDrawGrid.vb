@@ -18,11 +18,11 @@ Partial Public Class FormPlunging
         Call Me.Close()
     End Sub
 
-    Private Sub FormCirDown_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormPlunging_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim i As Integer
         Dim strData As String
         Try
-            ' Plunging.ini is one value per line in a fixed order. FormCirDown_Load reads it back
+            ' Plunging.ini is one value per line in a fixed order. FormPlunging_Load reads it back
             ' by position, so any added, removed or reordered line must change in both places.
             Dim wfile As New System.IO.StreamWriter(Curdr & "\" & "Plunging.ini")
             wfile.WriteLine(txtDia.Text)
@@ -48,7 +48,7 @@ Partial Public Class FormPlunging
             Else
                 wfile.WriteLine("0")
             End If
-            ' Unit codes: 1 for rbnUnit1, 2 for rbnUnit1000 and 3 for rbnUnit100. FormCirDown_Load
+            ' Unit codes: 1 for rbnUnit1, 2 for rbnUnit1000 and 3 for rbnUnit100. FormPlunging_Load
             ' and btnRead_Click depend on the same mapping.
             If rbnUnit1.Checked = True Then
                 wfile.WriteLine("1")
@@ -89,7 +89,7 @@ Partial Public Class FormPlunging
                 End If
                 ch1 = strc1.ToUpper
                 ' One space-separated line per row: the direction letter, then X, Y, Z, W, L1 and
-                ' L2. FormCirDown_Load splits on a single space, so a value must not contain a
+                ' L2. FormPlunging_Load splits on a single space, so a value must not contain a
                 ' space.
                 strData = ch1 & " " & Xv & " " & Yv & " " & Zv & " " & Wv & " " & L1v & " " & L2v
                 swfile.WriteLine(strData)
@@ -106,8 +106,8 @@ Partial Public Class FormPlunging
         End Try
     End Sub
 
-    Private Sub FormCirDown_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Curdr must be set before the ini files are looked up here, and FormCirDown_FormClosing
+    Private Sub FormPlunging_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Curdr must be set before the ini files are looked up here, and FormPlunging_FormClosing
         ' writes to the same folder.
         Curdr = Application.StartupPath
         Try

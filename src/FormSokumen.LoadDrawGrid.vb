@@ -15,11 +15,11 @@ Partial Public Class FormSokumen
         Me.Close()
     End Sub
 
-    Private Sub FormCirDown_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormSokumen_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
 
             Dim DD As System.IO.StreamWriter
-            ' The line order here must match the reads in FormCirDown_Load: 14 text fields, then
+            ' The line order here must match the reads in FormSokumen_Load: 14 text fields, then
             ' back feed, unit and method flags, then 5 file names. A field added or moved in one
             ' place must change in the other.
             DD = New System.IO.StreamWriter(Curdr & "\Sokumen.ini")
@@ -115,7 +115,7 @@ Partial Public Class FormSokumen
 
     End Sub
 
-    Private Sub FormCirDown_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormSokumen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Curdr must be set before anything else, since both settings files and the save on
         ' closing use it.

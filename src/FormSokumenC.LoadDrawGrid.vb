@@ -17,7 +17,7 @@ Partial Public Class FormSokumenC
 		Me.Close()
 	End Sub
 	
-	Private Sub FormCirDown_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+	Private Sub FormSokumenC_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		Dim i As Integer
 		
 		Try
@@ -127,7 +127,7 @@ Partial Public Class FormSokumenC
 		End Try
 	End Sub
 	
-	Private Sub FormCirDown_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+	Private Sub FormSokumenC_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 		
 		Dim Line As String
 		Dim strTmp() As String
