@@ -334,6 +334,19 @@ M01")
     End Sub
 
     <Fact>
+    Public Sub RowWithoutDirectionGivesMessage()
+        ' A row read from an NC file has no direction.
+        For Each f As Form In {Open(Of FormSokumenC)(""), Open(Of FormHeelC)(""), Open(Of FormLGuideC)("")}
+            CType(Box(f, "DataGridView1"), DataGridView).Rows.Add(Nothing, 100, 50, 0, 40, 30, 5, 5)
+            Using boxes As New MessageBoxWatch
+                CType(Box(f, "BtnDisp"), Button).PerformClick()
+                Assert.Equal({If(TypeOf f Is FormLGuideC, "Direction is not A(right up),B(left up),C(left down),D(right down).", "Direction is not L(Left),R(Right),T(Top),B(Bottom).")}, boxes.Texts)
+            End Using
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub HeelCKeepsSettingsInIniFiles()
         Using f = Open(Of FormHeelC)("txtZFchange2=3 RdoBtnYes rbnUnit1000 rbnNC", "l 100 50 0 40 30 5 5", "B 0 0 10 30 20 3 1")
             f.Close()

@@ -55,6 +55,19 @@ Public Class OffsetFormTests
     End Sub
 
     <Fact>
+    Public Sub RowWithoutDirectionGivesMessage()
+        ' A row read from an NC file has no direction.
+        For Each f As Form In {Tool(New FormHeel, ""), Tool(New FormLGuide, "")}
+            CType(Box(f, "DataGridView1"), DataGridView).Rows.Add(Nothing, 100, 50, 0, 40, 30, 5, 5)
+            Using boxes As New MessageBoxWatch
+                CType(Box(f, "BtnDisp"), Button).PerformClick()
+                Assert.Equal({If(TypeOf f Is FormHeel, "Direction is not L(Left),R(Right),T(Top),B(Bottom).", "Direction is not A(right up),B(left up),C(left down),D(right down).")}, boxes.Texts)
+            End Using
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub HeelStartWritesFourPrograms()
         Dim p = StartWrites(Of FormHeel)("L 100 50 0 40 30 5 5", "B 0 0 0 30 20 4 3")
         Has(p(0), "(HEEL GUIDE ROUGHING -OFFSET)", "(TOOL 10.00 PAI  D11  Z DOWN 2.00)", "(RAPID MOVE Z HEIGHT 50.00  APPROACH 20.00  G01 MODE 2.00 UP)")
