@@ -80,8 +80,7 @@ Partial Public Class FormLGuideC
 
         If analysis(0) = False Then Exit Sub
 
-        ' FilePath2 is set only in btnEditF_Click. Until that button has been used, the path is
-        ' Nothing and File.Exists returns False.
+        ' analysis(0) has just set FilePath2 from txtDir and txtFile2.
         If File.Exists(FilePath2) = False Then
             If English Then
                 MessageBox.Show("There is no Finish NC file.", "Confirmation")
