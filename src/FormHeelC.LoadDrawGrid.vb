@@ -83,10 +83,9 @@ Partial Public Class FormHeelC
 
             ' Each row is written on one line as the direction letter and then seven numbers,
             ' separated by single spaces, because Load splits on one space.
-            Dim sw2 As StreamWriter = New StreamWriter(Curdr & "\HeelDataC.ini")
+            Using sw2 As StreamWriter = New StreamWriter(Curdr & "\HeelDataC.ini")
 
             Dim Rn As Integer
-            Try
             Num2 = DataGridView1.RowCount
             For Rn = 0 To Num2 - 1
 
@@ -112,9 +111,8 @@ Partial Public Class FormHeelC
 
             Next
 
-            Finally
             sw2.Close()
-            End Try
+            End Using
 
         Catch ex As Exception
 
@@ -195,11 +193,9 @@ Partial Public Class FormHeelC
             If System.IO.File.Exists(Curdr & "\HeelDataC.ini") Then
 
                 Dim str As String
-                Dim sr As StreamReader = New StreamReader(Curdr & "\HeelDataC.ini")
+                Using sr As StreamReader = New StreamReader(Curdr & "\HeelDataC.ini")
                 Dim buf() As String
                 Dim Rn As Integer = 0
-
-                Try
 
                 Do
                     str = sr.ReadLine()
@@ -224,9 +220,8 @@ Partial Public Class FormHeelC
 
                 Loop
 
-                Finally
                 sr.Close()
-                End Try
+                End Using
 
             End If
 

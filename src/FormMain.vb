@@ -33,7 +33,11 @@ Public Class FormMain
                 SW.WriteLine(G01Hosei)
                 SW.Close()
             Catch ex As Exception
-                MsgBox(Curdr & "\" & "Parameter.ini" + vbCrLf + ex.Message)
+                If English = True Then
+                    MsgBox(Curdr & "\" & "Parameter.ini can't write." + vbCrLf + ex.Message)
+                Else
+                    MsgBox(Curdr & "\" & "Parameter.iniファイルが書き込めません。" + vbCrLf + ex.Message)
+                End If
             End Try
         End If
 

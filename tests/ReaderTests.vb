@@ -64,7 +64,7 @@ Public Class ReaderTests
 
     <Fact>
     Public Sub ClosingKeepsEveryRowOfTheTable()
-        ' A row read from an NC file has no direction; before the mend its save on closing emptied the file.
+        ' A row read from an NC file has no direction; the save on closing still writes every row.
         Using f As New FormSokumen, boxes As New MessageBoxWatch
             f.Show()
             f.DataGridView1.Rows.Clear()
