@@ -192,6 +192,7 @@ Partial Public Class FormHeel
 
         For i As Integer = 0 To Num2 - 1
             strc1 = CStr(Me.DataGridView1.Item(0, i).Value)
+            Try
             Xv = CDbl(Me.DataGridView1.Item(1, i).Value)
             Yv = CDbl(Me.DataGridView1.Item(2, i).Value)
             Zv = CDbl(Me.DataGridView1.Item(3, i).Value)
@@ -199,6 +200,14 @@ Partial Public Class FormHeel
             W2v = CDbl(Me.DataGridView1.Item(5, i).Value)
             L1v = CDbl(Me.DataGridView1.Item(6, i).Value)
             L2v = CDbl(Me.DataGridView1.Item(7, i).Value)
+            Catch ex As InvalidCastException
+                If English = True Then
+                    MsgBox("There is data that is not a number.", MsgBoxStyle.OkOnly, "Error!")
+                Else
+                    MsgBox("数値以外のデータがあります。", MsgBoxStyle.OkOnly, "エラー！")
+                End If
+                Return False
+            End Try
             ' Reading stops at the first row whose X, Y, Z, Width1 and Width2 are all zero. Rows
             ' below it are ignored even if they are filled.
             If Xv = 0 And Yv = 0 And Zv = 0 And Wv = 0 And W2v = 0 Then

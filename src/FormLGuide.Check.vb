@@ -214,6 +214,7 @@ Partial Public Class FormLGuide
 
             strc1 = DataGridView1.Item(0, A).Value '方向　　　
 
+            Try
             Xv = DataGridView1.Item(1, A).Value     '方向）４号　　　内角　　）文字型以外使用） Ｒ
             Yv = DataGridView1.Item(2, A).Value     '方向）４号　　　内角　　）文字型以外使用） Ｒ
             Zv = DataGridView1.Item(3, A).Value     '方向）４号　　　内角　　）文字型以外使用） Ｒ
@@ -221,6 +222,14 @@ Partial Public Class FormLGuide
             W2v = DataGridView1.Item(5, A).Value    '縦幅）文字型
             L1v = DataGridView1.Item(6, A).Value    '切削範囲　荒）文字型
             L2v = DataGridView1.Item(7, A).Value    '切削範囲　仕上）文字型
+            Catch ex As InvalidCastException
+                If English = True Then
+                    MsgBox("There is data that is not a number.", , "Error!")
+                Else
+                    MsgBox("数値以外のデータがあります。", , "エラー！")
+                End If
+                Return False
+            End Try
 
             '値がすべて０なら、読込みを終了する
             If Xv = 0 And Yv = 0 And Zv = 0 And Wv = 0 And W2v = 0 Then Exit For

@@ -215,6 +215,7 @@ Partial Public Class FormLGuideC
         Dim id As Integer
         For id = 0 To Num2 - 1
             strc1 = DataGridView1.Item(0, id).Value
+            Try
             Xv = CDbl(DataGridView1.Item(1, id).Value)
             Yv = CDbl(DataGridView1.Item(2, id).Value)
             Zv = CDbl(DataGridView1.Item(3, id).Value)
@@ -222,6 +223,15 @@ Partial Public Class FormLGuideC
             W2v = CDbl(DataGridView1.Item(5, id).Value)
             L1v = CDbl(DataGridView1.Item(6, id).Value)
             L2v = CDbl(DataGridView1.Item(7, id).Value)
+            Catch ex As InvalidCastException
+                If English Then
+                    MsgBox("There is data that is not a number.", , "Error!")
+                Else
+                    MsgBox("数値以外のデータがあります。", , "エラー！")
+                End If
+                analysis = False
+                Exit Function
+            End Try
 
             ' A row whose X, Y, Z and both widths are all zero ends the list, and later rows are
             ' never read. L1 and L2 play no part in this test.

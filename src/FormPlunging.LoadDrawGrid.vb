@@ -598,9 +598,8 @@ Partial Public Class FormPlunging
         n = 0
         i = 0
 
-        ' A line starting with "(" returns False and leaves Out untouched. StrLine must not be
-        ' empty, because Substring(0, 1) throws on an empty string.
-        If StrLine.Substring(i, 1) = "(" Then
+        ' An empty line, or one starting with "(", returns False and leaves Out untouched.
+        If StrLine.Length = 0 OrElse StrLine.Substring(i, 1) = "(" Then
             GoTo L0
         End If
 

@@ -331,6 +331,12 @@ M01")
             End Using
             f.Close()
         Next
+        Dim g = Open(Of FormLGuideC)("", "A abc 50 0 40 30 5 5")
+        Using boxes As New MessageBoxWatch
+            CType(Box(g, "BtnDisp"), Button).PerformClick()
+            Assert.Equal({"There is data that is not a number."}, boxes.Texts)
+            g.Close()
+        End Using
     End Sub
 
     <Fact>

@@ -52,6 +52,13 @@ Public Class OffsetFormTests
             End Using
             f.Close()
         Next
+        For Each f As Form In {Tool(New FormHeel, "", "A abc 50 0 40 30 5 5"), Tool(New FormLGuide, "", "A abc 50 0 40 30 5 5")}
+            Using boxes As New MessageBoxWatch
+                CType(Box(f, "BtnDisp"), Button).PerformClick()
+                Assert.Equal({"There is data that is not a number."}, boxes.Texts)
+                f.Close()
+            End Using
+        Next
     End Sub
 
     <Fact>

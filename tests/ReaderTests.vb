@@ -60,6 +60,14 @@ Public Class ReaderTests
             Assert.Equal("R", CStr(f.DataGridView1(0, 2).Value))
             f.Close()
         End Using
+        Using f As New FormPlunging, boxes As New MessageBoxWatch
+            f.Show()
+            f.rbnUnit1.Checked = True
+            f.rbnNoNC.Checked = True
+            WithFile(f.OpenFileDialog1, Sub() f.btnRead.PerformClick(), Tmp & ".dat")
+            Assert.Equal({"2 件読み込みました。"}, boxes.Texts)
+            f.Close()
+        End Using
     End Sub
 
     <Fact>
